@@ -1,0 +1,226 @@
+Partial Public Class CheckIn
+    Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    Protected Overloads Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing Then
+            If Not (components Is Nothing) Then
+                components.Dispose()
+            End If
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents cboRental As System.Windows.Forms.ComboBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents cboRenter As System.Windows.Forms.ComboBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents btnCheckIn As System.Windows.Forms.Button
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents rdoNo As System.Windows.Forms.RadioButton
+    Friend WithEvents rdoYes As System.Windows.Forms.RadioButton
+    Friend WithEvents txtStaff As System.Windows.Forms.TextBox
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents dgEquipment As System.Windows.Forms.DataGrid
+    Friend WithEvents txtDateTime As System.Windows.Forms.TextBox
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents txtDiscrep As System.Windows.Forms.TextBox
+    <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
+        Me.Label4 = New System.Windows.Forms.Label
+        Me.cboRental = New System.Windows.Forms.ComboBox
+        Me.Label3 = New System.Windows.Forms.Label
+        Me.cboRenter = New System.Windows.Forms.ComboBox
+        Me.Label2 = New System.Windows.Forms.Label
+        Me.Label1 = New System.Windows.Forms.Label
+        Me.btnCheckIn = New System.Windows.Forms.Button
+        Me.Label6 = New System.Windows.Forms.Label
+        Me.rdoNo = New System.Windows.Forms.RadioButton
+        Me.rdoYes = New System.Windows.Forms.RadioButton
+        Me.txtStaff = New System.Windows.Forms.TextBox
+        Me.Label5 = New System.Windows.Forms.Label
+        Me.dgEquipment = New System.Windows.Forms.DataGrid
+        Me.txtDateTime = New System.Windows.Forms.TextBox
+        Me.Label7 = New System.Windows.Forms.Label
+        Me.Label8 = New System.Windows.Forms.Label
+        Me.txtDiscrep = New System.Windows.Forms.TextBox
+        CType(Me.dgEquipment, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'Label4
+        '
+        Me.Label4.Location = New System.Drawing.Point(264, 72)
+        Me.Label4.Name = "Label4"
+        Me.Label4.Size = New System.Drawing.Size(88, 23)
+        Me.Label4.TabIndex = 14
+        Me.Label4.Text = "Checkout Date:"
+        '
+        'cboRental
+        '
+        Me.cboRental.Location = New System.Drawing.Point(264, 96)
+        Me.cboRental.Name = "cboRental"
+        Me.cboRental.Size = New System.Drawing.Size(144, 21)
+        Me.cboRental.TabIndex = 13
+        '
+        'Label3
+        '
+        Me.Label3.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label3.Location = New System.Drawing.Point(264, 40)
+        Me.Label3.Name = "Label3"
+        Me.Label3.Size = New System.Drawing.Size(136, 23)
+        Me.Label3.TabIndex = 12
+        Me.Label3.Text = "Rental History"
+        '
+        'cboRenter
+        '
+        Me.cboRenter.Location = New System.Drawing.Point(40, 72)
+        Me.cboRenter.Name = "cboRenter"
+        Me.cboRenter.Size = New System.Drawing.Size(208, 21)
+        Me.cboRenter.TabIndex = 11
+        '
+        'Label2
+        '
+        Me.Label2.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label2.Location = New System.Drawing.Point(40, 40)
+        Me.Label2.Name = "Label2"
+        Me.Label2.Size = New System.Drawing.Size(152, 24)
+        Me.Label2.TabIndex = 10
+        Me.Label2.Text = "Select Renter"
+        '
+        'Label1
+        '
+        Me.Label1.Font = New System.Drawing.Font("Microsoft Sans Serif", 18.0!, System.Drawing.FontStyle.Bold Or System.Drawing.FontStyle.Underline, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label1.Location = New System.Drawing.Point(8, 0)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(128, 32)
+        Me.Label1.TabIndex = 9
+        Me.Label1.Text = "Check In"
+        '
+        'btnCheckIn
+        '
+        Me.btnCheckIn.Enabled = False
+        Me.btnCheckIn.Location = New System.Drawing.Point(40, 416)
+        Me.btnCheckIn.Name = "btnCheckIn"
+        Me.btnCheckIn.TabIndex = 22
+        Me.btnCheckIn.Text = "Check In"
+        '
+        'Label6
+        '
+        Me.Label6.Location = New System.Drawing.Point(40, 360)
+        Me.Label6.Name = "Label6"
+        Me.Label6.Size = New System.Drawing.Size(100, 16)
+        Me.Label6.TabIndex = 21
+        Me.Label6.Text = "Checked In?"
+        '
+        'rdoNo
+        '
+        Me.rdoNo.Location = New System.Drawing.Point(88, 376)
+        Me.rdoNo.Name = "rdoNo"
+        Me.rdoNo.Size = New System.Drawing.Size(48, 24)
+        Me.rdoNo.TabIndex = 20
+        Me.rdoNo.Text = "No"
+        '
+        'rdoYes
+        '
+        Me.rdoYes.Location = New System.Drawing.Point(40, 376)
+        Me.rdoYes.Name = "rdoYes"
+        Me.rdoYes.Size = New System.Drawing.Size(48, 24)
+        Me.rdoYes.TabIndex = 19
+        Me.rdoYes.Text = "Yes"
+        '
+        'txtStaff
+        '
+        Me.txtStaff.Location = New System.Drawing.Point(40, 200)
+        Me.txtStaff.Name = "txtStaff"
+        Me.txtStaff.TabIndex = 18
+        Me.txtStaff.Text = ""
+        '
+        'Label5
+        '
+        Me.Label5.Location = New System.Drawing.Point(40, 176)
+        Me.Label5.Name = "Label5"
+        Me.Label5.TabIndex = 17
+        Me.Label5.Text = "Staff ID"
+        '
+        'dgEquipment
+        '
+        Me.dgEquipment.CaptionText = "Equipment"
+        Me.dgEquipment.CaptionVisible = False
+        Me.dgEquipment.DataMember = ""
+        Me.dgEquipment.HeaderForeColor = System.Drawing.SystemColors.ControlText
+        Me.dgEquipment.Location = New System.Drawing.Point(264, 128)
+        Me.dgEquipment.Name = "dgEquipment"
+        Me.dgEquipment.PreferredColumnWidth = 100
+        Me.dgEquipment.ReadOnly = True
+        Me.dgEquipment.Size = New System.Drawing.Size(240, 120)
+        Me.dgEquipment.TabIndex = 16
+        '
+        'txtDateTime
+        '
+        Me.txtDateTime.Location = New System.Drawing.Point(40, 144)
+        Me.txtDateTime.Name = "txtDateTime"
+        Me.txtDateTime.Size = New System.Drawing.Size(144, 20)
+        Me.txtDateTime.TabIndex = 24
+        Me.txtDateTime.Text = ""
+        '
+        'Label7
+        '
+        Me.Label7.Location = New System.Drawing.Point(40, 112)
+        Me.Label7.Name = "Label7"
+        Me.Label7.Size = New System.Drawing.Size(144, 32)
+        Me.Label7.TabIndex = 23
+        Me.Label7.Text = "Real Check In Date Time mm/dd/yyyy hh:mm:ss"
+        '
+        'Label8
+        '
+        Me.Label8.Location = New System.Drawing.Point(40, 240)
+        Me.Label8.Name = "Label8"
+        Me.Label8.TabIndex = 25
+        Me.Label8.Text = "Discrepancies"
+        '
+        'txtDiscrep
+        '
+        Me.txtDiscrep.Location = New System.Drawing.Point(40, 264)
+        Me.txtDiscrep.Multiline = True
+        Me.txtDiscrep.Name = "txtDiscrep"
+        Me.txtDiscrep.Size = New System.Drawing.Size(320, 72)
+        Me.txtDiscrep.TabIndex = 26
+        Me.txtDiscrep.Text = ""
+        '
+        'CheckIn
+        '
+        Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
+        Me.ClientSize = New System.Drawing.Size(536, 486)
+        Me.Controls.Add(Me.txtDiscrep)
+        Me.Controls.Add(Me.Label8)
+        Me.Controls.Add(Me.txtDateTime)
+        Me.Controls.Add(Me.Label7)
+        Me.Controls.Add(Me.btnCheckIn)
+        Me.Controls.Add(Me.Label6)
+        Me.Controls.Add(Me.rdoNo)
+        Me.Controls.Add(Me.rdoYes)
+        Me.Controls.Add(Me.txtStaff)
+        Me.Controls.Add(Me.Label5)
+        Me.Controls.Add(Me.dgEquipment)
+        Me.Controls.Add(Me.Label4)
+        Me.Controls.Add(Me.cboRental)
+        Me.Controls.Add(Me.Label3)
+        Me.Controls.Add(Me.cboRenter)
+        Me.Controls.Add(Me.Label2)
+        Me.Controls.Add(Me.Label1)
+        Me.Name = "CheckIn"
+        Me.Text = "CheckIn"
+        CType(Me.dgEquipment, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+
+    End Sub
+
+End Class
