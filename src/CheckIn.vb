@@ -22,7 +22,7 @@ Partial Public Class CheckIn
     Private Sub Refresh_Renters_List()
         Dim cnPath As SqlConnection
         Dim cnPath1 As String
-        cnPath1 = "Data Source=203.0.113.10;Initial Catalog=dbgrp1;User Id=<db-user>;Password=<db-password>;"
+        cnPath1 = ConfigurationManager.ConnectionStrings("dbgrp1").ConnectionString
         cnPath = New SqlConnection(cnPath1)
         Dim ds As New DataSet
         Dim dc As New SqlCommand("select FirstName + ' ' + LastName as [Name], RenterID from View_all_renter_info order by firstname", cnPath)
@@ -44,7 +44,7 @@ Partial Public Class CheckIn
 
     Private Sub Get_Renter_History()
         Dim cnPath1 As SqlConnection
-        cnPath1 = New SqlConnection("Data Source=203.0.113.10;Initial Catalog=dbgrp1;User Id=<db-user>;Password=<db-password>;")
+        cnPath1 = New SqlConnection(ConfigurationManager.ConnectionStrings("dbgrp1").ConnectionString)
         Dim ds As New DataSet
         Dim renter_id As Integer = CType(cboRenter.SelectedValue, Integer)
         Dim dc As New SqlCommand("Find_renters_invoice2", cnPath1)
@@ -76,7 +76,7 @@ Partial Public Class CheckIn
     Private Sub cboRental_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboRental.SelectedIndexChanged
         'get the equipment for this rental from view_checkout_equipment stored procedure
         Dim cnPath1 As SqlConnection
-        cnPath1 = New SqlConnection("Data Source=203.0.113.10;Initial Catalog=dbgrp1;User Id=<db-user>;Password=<db-password>;")
+        cnPath1 = New SqlConnection(ConfigurationManager.ConnectionStrings("dbgrp1").ConnectionString)
         Dim ds As New DataSet
         Dim rentalID As Integer = CType(cboRental.SelectedValue, Integer)
         Dim dc As New SqlCommand("view_checkout_equipment", cnPath1)
@@ -112,7 +112,7 @@ Partial Public Class CheckIn
 
     Private Sub btnCheckIn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCheckIn.Click
         Dim cnPath As SqlConnection
-        cnPath = New SqlConnection("Data Source=203.0.113.10;Initial Catalog=dbgrp1;User Id=<db-user>;Password=<db-password>;")
+        cnPath = New SqlConnection(ConfigurationManager.ConnectionStrings("dbgrp1").ConnectionString)
         Dim ds As New DataSet
         Dim realTime As DateTime
         Dim dc As SqlCommand

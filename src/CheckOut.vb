@@ -18,7 +18,7 @@ Public Class CheckOut
     End Sub
     Private Sub Refresh_Renters_List()
         'Connect to DB
-        Dim con As New SqlConnection("Data Source=203.0.113.10;Initial Catalog=dbgrp1;User Id=<db-user>;Password=<db-password>;")
+        Dim con As New SqlConnection(ConfigurationManager.ConnectionStrings("dbgrp1").ConnectionString)
         Dim scom As New SqlCommand("select FirstName + ' ' + LastName as [Name], RenterID from View_all_renter_info order by firstname", con)
         Dim da As SqlDataAdapter
         Dim dr As SqlDataReader
@@ -43,7 +43,7 @@ Public Class CheckOut
         scom.Connection.Close()
     End Sub
     Private Sub Get_Renter_History()
-        Dim con As New SqlConnection("Data Source=203.0.113.10;Initial Catalog=dbgrp1;User Id=<db-user>;Password=<db-password>;")
+        Dim con As New SqlConnection(ConfigurationManager.ConnectionStrings("dbgrp1").ConnectionString)
         Dim scom As SqlCommand
         Dim da As SqlDataAdapter
         Dim dr As SqlDataReader
@@ -78,7 +78,7 @@ Public Class CheckOut
     End Sub
 
     Private Sub cboRental_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboRental.SelectedIndexChanged
-        Dim con As New SqlConnection("Data Source=203.0.113.10;Initial Catalog=dbgrp1;User Id=<db-user>;Password=<db-password>;")
+        Dim con As New SqlConnection(ConfigurationManager.ConnectionStrings("dbgrp1").ConnectionString)
         Dim scom As SqlCommand
         Dim da As SqlDataAdapter
         Dim dr As SqlDataReader
@@ -104,7 +104,7 @@ Public Class CheckOut
     End Sub
 
     Private Sub btnCheckOut_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCheckOut.Click
-    Dim con As New SqlConnection("Data Source=203.0.113.10;Initial Catalog=dbgrp1;User Id=<db-user>;Password=<db-password>;")
+    Dim con As New SqlConnection(ConfigurationManager.ConnectionStrings("dbgrp1").ConnectionString)
     Dim scom As SqlCommand
     Dim da As SqlDataAdapter
     Dim dr As SqlDataReader

@@ -24,8 +24,7 @@ Public Class Equipment
     ''' </summary>
     Private Sub Equipment_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Setup Connection
-        Dim objConn As New SqlClient.SqlConnection("Data Source=203.0.113.10;Initial Catalog=dbgrp1;" & _
-           "User Id=app_user;Password=<PASSWORD>;")
+        Dim objConn As New SqlClient.SqlConnection(ConfigurationManager.ConnectionStrings("dbgrp1").ConnectionString)
 
         ' Setup datset
         Dim ds As New DataSet

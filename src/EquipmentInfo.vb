@@ -17,7 +17,7 @@ Partial Public Class EquipmentInfo
     ''' </summary>
     Private Sub Form2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'Declare connection
-        Dim cn As New SqlConnection("Data Source=203.0.113.10;Initial Catalog=dbgrp1;User Id=<db-user>;Password=<db-password>;")
+        Dim cn As New SqlConnection(ConfigurationManager.ConnectionStrings("dbgrp1").ConnectionString)
 
         'Declare datasets
         Dim dsEquipment As New DataSet
@@ -141,7 +141,7 @@ Partial Public Class EquipmentInfo
     ''' </summary>
     Private Sub btnDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDelete.Click
         'Declare connection
-        Dim cn As New SqlConnection("Data Source=203.0.113.10;Initial Catalog=dbgrp1;User Id=<db-user>;Password=<db-password>;")
+        Dim cn As New SqlConnection(ConfigurationManager.ConnectionStrings("dbgrp1").ConnectionString)
 
         'Declare datasets
         Dim dsEquipment As New DataSet
@@ -179,7 +179,7 @@ Partial Public Class EquipmentInfo
 
     Private Sub cboEquipment_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboEquipment.SelectedIndexChanged
         'Declare connection
-        Dim cn As New SqlConnection("Data Source=203.0.113.10;Initial Catalog=dbgrp1;User Id=<db-user>;Password=<db-password>;")
+        Dim cn As New SqlConnection(ConfigurationManager.ConnectionStrings("dbgrp1").ConnectionString)
 
         'Declare datasets
         Dim dsEquipment As New DataSet
@@ -233,7 +233,7 @@ Partial Public Class EquipmentInfo
 
     Private Sub btnUpdate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnUpdate.Click
         'Declare connection
-        Dim cn As New SqlConnection("Data Source=203.0.113.10;Initial Catalog=dbgrp1;User Id=<db-user>;Password=<db-password>;")
+        Dim cn As New SqlConnection(ConfigurationManager.ConnectionStrings("dbgrp1").ConnectionString)
 
         'Declare datasets
         Dim dsEquipment As New DataSet
@@ -301,7 +301,7 @@ Partial Public Class EquipmentInfo
     ''' </summary>
     Private Sub btnAddNew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAddNew.Click
         'Declare connection
-        Dim cn As New SqlConnection("Data Source=203.0.113.10;Initial Catalog=dbgrp1;User Id=<db-user>;Password=<db-password>;")
+        Dim cn As New SqlConnection(ConfigurationManager.ConnectionStrings("dbgrp1").ConnectionString)
 
         'Declare datasets
         Dim dsEquipment As New DataSet
@@ -346,7 +346,7 @@ Partial Public Class EquipmentInfo
     ''' </summary>
     Private Sub Refresh_Equipment_Problems()
         'Declare connection
-        Dim cn As New SqlConnection("Data Source=203.0.113.10;Initial Catalog=dbgrp1;User Id=<db-user>;Password=<db-password>;")
+        Dim cn As New SqlConnection(ConfigurationManager.ConnectionStrings("dbgrp1").ConnectionString)
 
         'Declare datasets
         Dim dsProblems As New DataSet
@@ -391,7 +391,7 @@ Partial Public Class EquipmentInfo
     ''' </summary>
     Private Sub Refresh_Equipment_Certification()
         'Declare connection
-        Dim cn As New SqlConnection("Data Source=203.0.113.10;Initial Catalog=dbgrp1;User Id=<db-user>;Password=<db-password>;")
+        Dim cn As New SqlConnection(ConfigurationManager.ConnectionStrings("dbgrp1").ConnectionString)
 
         'Declare datasets
         Dim dsProblems As New DataSet

@@ -28,10 +28,7 @@ Partial Public Class RenterInfo
         Dim dr As System.Data.SqlClient.SqlDataReader
         Dim da As System.Data.SqlClient.SqlDataAdapter
 
-        cnn = New SqlClient.SqlConnection("Data Source=203.0.113.10;" & _
-  "Initial Catalog=dbgrp1;" & _
-  "User Id=app_user;" & _
-  "Password=<password>;")
+        cnn = New SqlClient.SqlConnection(ConfigurationManager.ConnectionStrings("dbgrp1").ConnectionString)
         ds = New DataSet
         cmd = New System.Data.SqlClient.SqlCommand _
             ("select FirstName + ' ' + LastName as [Name], RenterID " & _
@@ -69,10 +66,7 @@ Partial Public Class RenterInfo
         Dim dr As System.Data.SqlClient.SqlDataReader
         Dim da As System.Data.SqlClient.SqlDataAdapter
 
-        cnn = New SqlClient.SqlConnection("Data Source=203.0.113.10;" & _
-  "Initial Catalog=dbgrp1;" & _
-  "User Id=app_user;" & _
-  "Password=<password>;")
+        cnn = New SqlClient.SqlConnection(ConfigurationManager.ConnectionStrings("dbgrp1").ConnectionString)
         ds = New DataSet
 
         Dim strFname As String
@@ -109,10 +103,7 @@ Partial Public Class RenterInfo
         Dim dr As System.Data.SqlClient.SqlDataReader
         Dim da As System.Data.SqlClient.SqlDataAdapter
 
-        cnn = New SqlClient.SqlConnection("Data Source=203.0.113.10;" & _
-  "Initial Catalog=dbgrp1;" & _
-  "User Id=app_user;" & _
-  "Password=<password>;")
+        cnn = New SqlClient.SqlConnection(ConfigurationManager.ConnectionStrings("dbgrp1").ConnectionString)
         ds = New DataSet
 
         Dim strRENTER As String = 0
@@ -164,10 +155,7 @@ Partial Public Class RenterInfo
         Dim dr As System.Data.SqlClient.SqlDataReader
         Dim da As System.Data.SqlClient.SqlDataAdapter
 
-        cnn = New SqlClient.SqlConnection("Data Source=203.0.113.10;" & _
-  "Initial Catalog=dbgrp1;" & _
-  "User Id=app_user;" & _
-  "Password=<password>;")
+        cnn = New SqlClient.SqlConnection(ConfigurationManager.ConnectionStrings("dbgrp1").ConnectionString)
         ds = New DataSet
 
         cmd = New System.Data.SqlClient.SqlCommand _
@@ -204,10 +192,7 @@ Partial Public Class RenterInfo
             Dim cmd As System.Data.SqlClient.SqlCommand
             Dim dr As System.Data.SqlClient.SqlDataReader
 
-            cnn = New SqlClient.SqlConnection("Data Source=203.0.113.10;" & _
-      "Initial Catalog=dbgrp1;" & _
-      "User Id=app_user;" & _
-      "Password=<password>;")
+            cnn = New SqlClient.SqlConnection(ConfigurationManager.ConnectionStrings("dbgrp1").ConnectionString)
             ds = New DataSet
 
             Dim strFname As String = txtFname.Text
@@ -284,10 +269,7 @@ Partial Public Class RenterInfo
         Dim cmd As System.Data.SqlClient.SqlCommand
         Dim dr As System.Data.SqlClient.SqlDataReader
 
-        cnn = New SqlClient.SqlConnection("Data Source=203.0.113.10;" & _
-  "Initial Catalog=dbgrp1;" & _
-  "User Id=app_user;" & _
-  "Password=<password>;")
+        cnn = New SqlClient.SqlConnection(ConfigurationManager.ConnectionStrings("dbgrp1").ConnectionString)
         ds = New DataSet
 
         Dim strRENTER As String = 0
@@ -391,10 +373,7 @@ Partial Public Class RenterInfo
         Dim dr As System.Data.SqlClient.SqlDataReader
         Dim dtGrad As DateTime
 
-        cnn = New SqlClient.SqlConnection("Data Source=203.0.113.10;" & _
-  "Initial Catalog=dbgrp1;" & _
-  "User Id=app_user;" & _
-  "Password=<password>;")
+        cnn = New SqlClient.SqlConnection(ConfigurationManager.ConnectionStrings("dbgrp1").ConnectionString)
         ds = New DataSet
 
         Dim strFname As String = txtFname2.Text
@@ -478,10 +457,7 @@ Partial Public Class RenterInfo
         Dim dr As System.Data.SqlClient.SqlDataReader
         Dim dtIssued As Date
 
-        cnn = New SqlClient.SqlConnection("Data Source=203.0.113.10;" & _
-  "Initial Catalog=dbgrp1;" & _
-  "User Id=app_user;" & _
-  "Password=<password>;")
+        cnn = New SqlClient.SqlConnection(ConfigurationManager.ConnectionStrings("dbgrp1").ConnectionString)
         ds = New DataSet
 
         ' set parameters

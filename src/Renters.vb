@@ -9,7 +9,7 @@ Public Class Renters
     Public frmRenterInfo As New RenterInfo
     Private Sub Renters_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'connecting to database
-        Dim Conn As SqlConnection = New SqlConnection("Data Source=203.0.113.10;Initial Catalog=dbgrp1;User Id=app_user;Password=<PASSWORD>;")
+        Dim Conn As SqlConnection = New SqlConnection(ConfigurationManager.ConnectionStrings("dbgrp1").ConnectionString)
         'Creating dataset
         Dim ds As New DataSet()
         'creating command

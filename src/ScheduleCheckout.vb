@@ -16,7 +16,7 @@ Public Class ScheduleCheckout
     'Populates combobox with all renters
     '</summary>
     Private Sub Refresh_Renters_List()
-        Dim conString As String = "Data Source=203.0.113.10;Initial Catalog=dbgrp1;User Id=app_user;Password=<password>;"
+        Dim conString As String = ConfigurationManager.ConnectionStrings("dbgrp1").ConnectionString
         Dim myConnection As New SqlConnection(conString)
         Dim myDataSet As New DataSet
         Dim comm As New SqlCommand("select FirstName + ' ' + LastName as [Name], RenterID from View_all_renter_info order by firstname", myConnection)
@@ -48,7 +48,7 @@ Public Class ScheduleCheckout
     ''' nothing saved.
     ''' </summary>
     Private Sub btnNext_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnView.Click
-        Dim conString As String = "Data Source=203.0.113.10;Initial Catalog=dbgrp1;User Id=app_user;Password=<password>;"
+        Dim conString As String = ConfigurationManager.ConnectionStrings("dbgrp1").ConnectionString
         Dim myConnection As New SqlConnection(conString)
         Dim myDataSet As New DataSet
         Dim renterID As Integer
@@ -94,7 +94,7 @@ Public Class ScheduleCheckout
     End Sub
 
     Private Sub Get_Rental_ID()
-        Dim conString As String = "Data Source=203.0.113.10;Initial Catalog=dbgrp1;User Id=app_user;Password=<password>;"
+        Dim conString As String = ConfigurationManager.ConnectionStrings("dbgrp1").ConnectionString
         Dim myConnection As New SqlConnection(conString)
         Dim myDataSet As New DataSet
         Dim comm As SqlCommand
