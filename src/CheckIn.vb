@@ -86,6 +86,8 @@ Partial Public Class CheckIn
         Dim da As New SqlDataAdapter(dc)
         Try
             da.Fill(ds, "Equipment")
+            ' Mono's read-only DataGrid fails when it gets the focus on an empty list that allows new rows.
+            ds.Tables("Equipment").DefaultView.AllowNew = False
             dgEquipment.DataSource = (ds.Tables("Equipment").DefaultView)
         Catch ex As SqlException
         End Try

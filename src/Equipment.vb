@@ -46,6 +46,9 @@ Public Class Equipment
             ' Create datatable and tell the adapter to fill the data 
             da.Fill(ds, "Equipment")
 
+            ' Mono's read-only DataGrid fails when it gets the focus on an empty list that allows new rows.
+            ds.Tables("Equipment").DefaultView.AllowNew = False
+
             ' Set the datagrid to display the datasource.
             dgEquipment.DataSource = ds.Tables("Equipment").DefaultView
         Catch ex As SqlClient.SqlException

@@ -377,6 +377,8 @@ Partial Public Class EquipmentInfo
             daProblems.Fill(dsProblems, "Problems")
 
             'Data bind
+            ' Mono's read-only DataGrid fails when it gets the focus on an empty list that allows new rows.
+            dsProblems.Tables("Problems").DefaultView.AllowNew = False
             Me.dgProblems.DataSource = dsProblems.Tables("Problems").DefaultView
         Catch exp As SqlException
             'Insert error handling here
@@ -422,6 +424,8 @@ Partial Public Class EquipmentInfo
             daProblems.Fill(dsProblems, "Certification")
 
             'Data bind
+            ' Mono's read-only DataGrid fails when it gets the focus on an empty list that allows new rows.
+            dsProblems.Tables("Certification").DefaultView.AllowNew = False
             Me.dgCertification.DataSource = dsProblems.Tables("Certification").DefaultView
         Catch exp As SqlException
             'Insert error handling here

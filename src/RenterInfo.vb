@@ -87,6 +87,8 @@ Partial Public Class RenterInfo
 
         Try
             da.Fill(ds, "Certification_Level")
+            ' Mono's read-only DataGrid fails when it gets the focus on an empty list that allows new rows.
+            ds.Tables("Certification_Level").DefaultView.AllowNew = False
             dgCertification.DataSource = ds.Tables("Certification_Level").DefaultView
         Catch updateerror As System.Data.SqlClient.SqlException
             Dim e As System.Data.SqlClient.SqlException = updateerror

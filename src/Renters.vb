@@ -23,6 +23,8 @@ Public Class Renters
             ' The table name "Renters" given to Fill must match the Tables lookup on the next
             ' line.
             da.Fill(ds, "Renters")
+            ' Mono's read-only DataGrid fails when it gets the focus on an empty list that allows new rows.
+            ds.Tables("Renters").DefaultView.AllowNew = False
             dgRenters.DataSource = ds.Tables("Renters").DefaultView
         Catch exc As SqlException
         End Try

@@ -16,14 +16,14 @@ until admin -c 'select 1' >/dev/null 2>&1; do sleep 0.5; done
 
 [ "$(admin -c "select 1 from pg_roles where rolname = '$user'")" = 1 ] ||
   admin -c "create role $user login password '$password'"
-[ "${1:-}" = fresh ] && admin -c 'drop database if exists dbgrp1 with (force)'
+if [ "${1:-}" = fresh ]; then admin -c 'drop database if exists dbgrp1 with (force)'; fi
 if [ "$(admin -c "select 1 from pg_database where datname = 'dbgrp1'")" != 1 ]; then
   admin -c "create database dbgrp1 owner $user"
   PGPASSWORD=$password psql -h 127.0.0.1 -U "$user" -d dbgrp1 -v ON_ERROR_STOP=1 -q -f db/dbgrp1.sql
 fi
 
 dotnet build stubs/SqlServer -nologo -v q -o stubs/SqlServer/bin/out >/dev/null
-pkill -f 'stubs/SqlServer/bin/out/SqlServer.dll' || true
+while pkill -f 'stubs/SqlServer/bin/out/SqlServer.dll'; do sleep 0.2; done
 nohup dotnet stubs/SqlServer/bin/out/SqlServer.dll >/tmp/sqlserver-stand-in.log 2>&1 &
 for _ in $(seq 100); do
   (echo >/dev/tcp/127.0.0.1/1433) 2>/dev/null && exit 0

@@ -11,4 +11,16 @@ Public Class MainPageTests
 
         Assert.True(main.IsDisposed)
     End Sub
+
+    <Fact>
+    Public Sub EachEntryOpensItsScreen()
+        Dim main As New ValriRa.Form1
+        main.Show()
+        Dim opened As New List(Of String)
+        For Each entry As Label In {main.lblEquipment, main.lblRenters, main.lblCheckout, main.lblCheckout2, main.Label2}
+            opened.AddRange(Answering(Sub() ClickOn(entry)))
+        Next
+        Assert.Equal({"Equipment", "Renters", "ScheduleCheckout", "CheckOut", "CheckIn"}, opened)
+        main.Close()
+    End Sub
 End Class
