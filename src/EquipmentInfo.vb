@@ -185,7 +185,7 @@ Partial Public Class EquipmentInfo
         Dim dsEquipment As New DataSet
 
         'Declare variables
-        Dim equipmentName As String = Me.cboEquipment.SelectedValue.ToString
+        Dim equipmentName As String = Convert.ToString(Me.cboEquipment.SelectedValue)
 
         'Declare command
         Dim cmdEquipment As New SqlCommand("view_Single_Equipment", cn)

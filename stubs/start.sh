@@ -10,7 +10,7 @@ user=app_user
 password=valrira
 
 read -r version cluster _ < <(pg_lsclusters -h | head -n 1)
-pg_ctlcluster "$version" "$cluster" start 2>/dev/null || true
+pg_ctlcluster "$version" "$cluster" start >/dev/null 2>&1 || true
 admin() { runuser -u postgres -- psql -v ON_ERROR_STOP=1 -qAt "$@"; }
 until admin -c 'select 1' >/dev/null 2>&1; do sleep 0.5; done
 

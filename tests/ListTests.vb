@@ -1,6 +1,7 @@
 Public Class ListTests
     <Fact>
     Public Sub EquipmentListShowsItemsByTypeThenNameAndOpensTheInfoScreen()
+        Db.Run("delete from equipment where equipmentname like 'List %'")
         AddEquipment("List Tripod", "Video")
         AddEquipment("List Mic", "Audio")
         AddEquipment("List Amp", "Audio")
@@ -15,6 +16,7 @@ Public Class ListTests
 
     <Fact>
     Public Sub RentersListShowsRentersByFirstNameAndOpensRenterInfo()
+        Db.Run("delete from renter where lastname = 'Lister'")
         AddRenter("Zoe", "Lister")
         AddRenter("Adam", "Lister")
         AddRenter("Mia", "Lister")
