@@ -122,3 +122,85 @@ create function add_renter_certification2(renterid int, certificationid int, dat
 returns void language sql as $$
     insert into renter_certification (renterid, certificationid, dateissued) values ($1, $2, $3)
 $$;
+
+-- Rentals (ScheduleCheckout, CheckOut, CheckIn).
+
+create table rental (
+    rentalid serial primary key,
+    renterid int not null references renter on delete cascade,
+    requestdate_timeout timestamp not null,
+    requestdate_timein timestamp not null,
+    show varchar(100),
+    real_checkout_datetime timestamp,
+    all_checked_out varchar(3),
+    staff_checkoutid int,
+    real_checkin_datetime timestamp,
+    all_returned varchar(3),
+    staff_checkinid int,
+    discrepancynotes text
+);
+
+create table rental_equipment (
+    rentalid int not null references rental on delete cascade,
+    equipmentid int not null references equipment on delete cascade
+);
+
+-- With the check-in date it saves the rental; with only the renter and check-out date it returns
+-- that rental's RentalID.
+create function schedule_rental2(renterid int, requestdate_timeout timestamp,
+                                 requestdate_timein timestamp default null, show varchar default null)
+returns table (rentalid int) language plpgsql as $$
+begin
+    if requestdate_timein is null then
+        return query select r.rentalid from rental r
+            where r.renterid = $1 and r.requestdate_timeout = $2 order by r.rentalid desc limit 1;
+    else
+        insert into rental (renterid, requestdate_timeout, requestdate_timein, show) values ($1, $2, $3, $4);
+    end if;
+end
+$$;
+
+-- The equipment that no rental over the same dates holds, unless that rental is checked in.
+create function view_available_equipment(rentalid int)
+returns table (equipmentid int, equipmentname varchar)
+language sql as $$
+    select e.equipmentid, e.equipmentname from equipment e, rental this
+    where this.rentalid = $1 and not exists (
+        select 1 from rental_equipment re join rental r using (rentalid)
+        where re.equipmentid = e.equipmentid and r.real_checkin_datetime is null
+          and r.requestdate_timeout <= this.requestdate_timein and r.requestdate_timein >= this.requestdate_timeout)
+    order by e.type, e.equipmentname
+$$;
+
+create function add_rental_equipment(rentalid int, equipmentid int)
+returns void language sql as $$
+    insert into rental_equipment (rentalid, equipmentid) values ($1, $2)
+$$;
+
+create function find_renters_invoice2(renterid int)
+returns table (rentalid int, requestdate_timeout timestamp)
+language sql as $$
+    select r.rentalid, r.requestdate_timeout from rental r where r.renterid = $1 order by r.requestdate_timeout
+$$;
+
+create function view_checkout_equipment(rentalid int)
+returns table (equipmentid int, equipmentname varchar, type varchar, condition varchar)
+language sql as $$
+    select e.equipmentid, e.equipmentname, e.type, e.condition
+    from rental_equipment re join equipment e using (equipmentid) where re.rentalid = $1 order by e.equipmentname
+$$;
+
+create function checkout(rentalid int, real_checkout_datetime timestamp, all_checked_out varchar, staff_checkoutid int)
+returns void language sql as $$
+    update rental set real_checkout_datetime = $2, all_checked_out = $3, staff_checkoutid = $4 where rental.rentalid = $1
+$$;
+
+-- Notes given at check-in become a problem of each item on the rental.
+create function checkin(rentalid int, real_checkint_datetime timestamp, all_returned varchar, staff_checkinid int,
+                        discrepancynotes text)
+returns void language sql as $$
+    update rental set real_checkin_datetime = $2, all_returned = $3, staff_checkinid = $4, discrepancynotes = $5
+    where rental.rentalid = $1;
+    insert into equipment_problem (equipmentid, problem, datereported)
+        select re.equipmentid, $5, $2 from rental_equipment re where re.rentalid = $1 and $5 <> '';
+$$;

@@ -160,7 +160,7 @@ Partial Public Class CheckIn
         dc.Connection.Open()
         dc.ExecuteNonQuery()
         dc.Connection.Close()
-        MsgBox("Checkout Successful")
+        MsgBox("Check In Successful")
 
     End Sub
 End Class

@@ -90,6 +90,7 @@ Public Class ScheduleCheckout
 
         ' Reached only when ExecuteNonQuery did not throw.
         Get_Rental_ID()
+        Refresh_Available_Equipment()
 
     End Sub
 
@@ -123,5 +124,61 @@ Public Class ScheduleCheckout
 
     End Sub
 
+    '<summary>
+    'Populates ComboBox1 with the equipment free over the dates of the rental in txtRentalID
+    '</summary>
+    Private Sub Refresh_Available_Equipment()
+        Dim myConnection As New SqlConnection(ConfigurationManager.ConnectionStrings("dbgrp1").ConnectionString)
+        Dim myDataSet As New DataSet
+        Dim comm As New SqlCommand("View_Available_Equipment", myConnection)
+        comm.CommandType = CommandType.StoredProcedure
+        comm.Parameters.Add(New SqlParameter("@RentalID", CInt(txtRentalID.Text)))
+
+        comm.Connection.Open()
+
+        Dim dtr As New SqlDataAdapter(comm)
+        Try
+            dtr.Fill(myDataSet, "Equipment")
+            ComboBox1.DisplayMember = "EquipmentName"
+            ComboBox1.ValueMember = "EquipmentID"
+            ComboBox1.DataSource = myDataSet.Tables("Equipment").DefaultView
+        Catch ex As SqlException
+        End Try
+
+        comm.Connection.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Handles btnAdd: puts the equipment chosen in ComboBox1 on the rental in txtRentalID, which
+    ''' btnNext_Click fills once the rental is saved.
+    ''' </summary>
+    Private Sub btnAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAdd.Click
+        Dim myConnection As New SqlConnection(ConfigurationManager.ConnectionStrings("dbgrp1").ConnectionString)
+        Dim comm As SqlCommand
+
+        If txtRentalID.Text = "" Then
+            MsgBox("Please save the rental first.")
+            Exit Sub
+        End If
+
+        If ComboBox1.Items.Count = 0 Then
+            MsgBox("There is no equipment to add.")
+            Exit Sub
+        End If
+
+        comm = New SqlCommand("Add_Rental_Equipment", myConnection)
+        comm.CommandType = CommandType.StoredProcedure
+        comm.Parameters.Add(New SqlParameter("@RentalID", CInt(txtRentalID.Text)))
+        comm.Parameters.Add(New SqlParameter("@EquipmentID", CInt(ComboBox1.SelectedValue)))
+
+        comm.Connection.Open()
+
+        comm.ExecuteNonQuery()
+
+        comm.Connection.Close()
+
+        MsgBox(ComboBox1.Text & " has been added to the rental.")
+        Refresh_Available_Equipment()
+    End Sub
 
 End Class
