@@ -230,8 +230,6 @@ Public Class Session
     Private Shared Function KindOf(ByVal type As Type) As ColumnKind
         If type Is GetType(Short) OrElse type Is GetType(Integer) Then Return ColumnKind.Int
         If type Is GetType(Long) Then Return ColumnKind.BigInt
-        If type Is GetType(Boolean) Then Return ColumnKind.Bit
-        If type Is GetType(Single) OrElse type Is GetType(Double) OrElse type Is GetType(Decimal) Then Return ColumnKind.Float
         If type Is GetType(Date) Then Return ColumnKind.DateTime
         Return ColumnKind.Text
     End Function

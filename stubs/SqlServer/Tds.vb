@@ -70,8 +70,6 @@ End Class
 Public Enum ColumnKind
     Int
     BigInt
-    Bit
-    Float
     DateTime
     Text
 End Enum
@@ -96,10 +94,6 @@ Public Class TokenWriter
     Public Function ToArray() As Byte()
         Return data.ToArray()
     End Function
-
-    Public Sub Raw(ByVal bytes As Byte())
-        w.Write(bytes)
-    End Sub
 
     Private Sub BVarChar(ByVal writer As BinaryWriter, ByVal text As String)
         writer.Write(CByte(text.Length))
@@ -177,8 +171,6 @@ Public Class TokenWriter
             Select Case kinds(i)
                 Case ColumnKind.Int : w.Write(New Byte() {&H26, 4})
                 Case ColumnKind.BigInt : w.Write(New Byte() {&H26, 8})
-                Case ColumnKind.Bit : w.Write(New Byte() {&H68, 1})
-                Case ColumnKind.Float : w.Write(New Byte() {&H6D, 8})
                 Case ColumnKind.DateTime : w.Write(New Byte() {&H6F, 8})
                 Case Else
                     ' nvarchar(max): its values go as PLP chunks.
@@ -216,12 +208,6 @@ Public Class TokenWriter
                     Case ColumnKind.BigInt
                         w.Write(CByte(8))
                         w.Write(Convert.ToInt64(value))
-                    Case ColumnKind.Bit
-                        w.Write(CByte(1))
-                        w.Write(If(CBool(value), CByte(1), CByte(0)))
-                    Case ColumnKind.Float
-                        w.Write(CByte(8))
-                        w.Write(Convert.ToDouble(value))
                     Case ColumnKind.DateTime
                         ' Days since 1900-01-01, then the time of day in 1/300 seconds.
                         Dim d As Date = CDate(value)
@@ -241,31 +227,26 @@ Public Class TokenWriter
 
     ''' <summary>
     ''' Reads one RPC parameter value: TYPE_INFO, then the value. Only the types that the program
-    ''' sends: INTN, BITN, FLTN, DATETIMN and NVARCHAR/NCHAR (with PLP for nvarchar(max)).
+    ''' sends: INTN, DATETIMN and NVARCHAR (with PLP for nvarchar(max)).
     ''' </summary>
     Public Shared Function ReadValue(ByVal r As BinaryReader) As Object
         Dim type As Byte = r.ReadByte()
         Select Case type
-            Case &H26, &H68, &H6D, &H6F
+            Case &H26, &H6F
                 r.ReadByte()
                 Dim length As Byte = r.ReadByte()
                 If length = 0 Then Return DBNull.Value
                 Dim bytes As Byte() = r.ReadBytes(length)
-                Select Case type
-                    Case &H68 : Return bytes(0) <> 0
-                    Case &H6D : Return If(length = 4, CDbl(BitConverter.ToSingle(bytes, 0)), BitConverter.ToDouble(bytes, 0))
-                    Case &H6F
-                        If length = 4 Then Return Day0.AddDays(BitConverter.ToUInt16(bytes, 0)).AddMinutes(BitConverter.ToUInt16(bytes, 2))
-                        Return Day0.AddDays(BitConverter.ToInt32(bytes, 0)).AddTicks(CLng(Math.Round(BitConverter.ToUInt32(bytes, 4) * TimeSpan.TicksPerSecond / 300.0)))
-                    Case Else
-                        Select Case length
-                            Case 1 : Return CInt(bytes(0))
-                            Case 2 : Return CInt(BitConverter.ToInt16(bytes, 0))
-                            Case 4 : Return BitConverter.ToInt32(bytes, 0)
-                            Case Else : Return BitConverter.ToInt64(bytes, 0)
-                        End Select
+                If type = &H6F Then
+                    Return Day0.AddDays(BitConverter.ToInt32(bytes, 0)).AddTicks(CLng(Math.Round(BitConverter.ToUInt32(bytes, 4) * TimeSpan.TicksPerSecond / 300.0)))
+                End If
+                Select Case length
+                    Case 1 : Return CInt(bytes(0))
+                    Case 2 : Return CInt(BitConverter.ToInt16(bytes, 0))
+                    Case 4 : Return BitConverter.ToInt32(bytes, 0)
+                    Case Else : Return BitConverter.ToInt64(bytes, 0)
                 End Select
-            Case &HE7, &HEF
+            Case &HE7
                 Dim maxLength As UShort = r.ReadUInt16()
                 r.ReadBytes(Collation.Length)
                 If maxLength = UShort.MaxValue Then
