@@ -27,8 +27,8 @@ Friend Module Db
         Return CInt(Run("select max(renterid) from renter where firstname = @p0 and lastname = @p1", firstName, lastName))
     End Function
 
-    ''' <summary>The values of one column of a grid's rows, in the order shown.</summary>
-    Function Column(ByVal grid As DataGrid, ByVal name As String) As List(Of String)
-        Return CType(grid.DataSource, DataView).Cast(Of DataRowView)().Select(Function(row) CStr(row(name))).ToList()
+    ''' <summary>The values of one column of the rows that a grid or a list shows, in their order.</summary>
+    Function Column(ByVal shown As Object, ByVal name As String) As List(Of String)
+        Return CType(shown.DataSource, DataView).Cast(Of DataRowView)().Select(Function(row) CStr(row(name))).ToList()
     End Function
 End Module

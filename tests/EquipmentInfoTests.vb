@@ -82,8 +82,7 @@ Public Class EquipmentInfoTests
 
         Assert.Equal({"Delete Stand has been deleted."}, Answering(Sub() screen.btnDelete.PerformClick()))
 
-        Dim names As List(Of String) = CType(screen.cboEquipment.DataSource, DataView).Cast(Of DataRowView)().Select(Function(r) CStr(r("EquipmentName"))).ToList()
-        Assert.DoesNotContain("Delete Stand", names)
+        Assert.DoesNotContain("Delete Stand", Column(screen.cboEquipment, "EquipmentName"))
         Assert.Equal(0, CInt(Db.Run("select count(*) from equipment_problem where equipmentid = @p0", id)))
         screen.Close()
     End Sub

@@ -17,10 +17,6 @@ Public Class RentalTests
         Return screen
     End Function
 
-    Private Function Offered(ByVal screen As ValriRa.ScheduleCheckout) As List(Of String)
-        Return CType(screen.ComboBox1.DataSource, DataView).Cast(Of DataRowView)().Select(Function(r) CStr(r("EquipmentName"))).ToList()
-    End Function
-
     <Fact>
     Public Sub ScheduleSavesTheRentalAndKeepsItsNumberButRefusesABadDate()
         Dim renterId As Integer = AddRenter("Sam", "Scheduler")
@@ -41,15 +37,15 @@ Public Class RentalTests
         Dim renterId As Integer = AddRenter("Rita", "Renter")
         Dim screen As ValriRa.ScheduleCheckout = Schedule(renterId, "2026-08-01", "2026-08-05")
         screen.btnView.PerformClick()
-        Assert.Contains("Rent Spotlight", Offered(screen))
+        Assert.Contains("Rent Spotlight", Column(screen.ComboBox1, "EquipmentName"))
 
         screen.ComboBox1.Text = "Rent Spotlight"
         Assert.Equal({"Rent Spotlight has been added to the rental."}, Answering(Sub() screen.btnAdd.PerformClick()))
-        Assert.DoesNotContain("Rent Spotlight", Offered(screen))
+        Assert.DoesNotContain("Rent Spotlight", Column(screen.ComboBox1, "EquipmentName"))
 
         Dim other As ValriRa.ScheduleCheckout = Schedule(AddRenter("Otto", "Overlap"), "2026-08-04", "2026-08-09")
         other.btnView.PerformClick()
-        Assert.DoesNotContain("Rent Spotlight", Offered(other))
+        Assert.DoesNotContain("Rent Spotlight", Column(other.ComboBox1, "EquipmentName"))
 
         Dim checkout As New ValriRa.CheckOut
         checkout.Show()
@@ -136,7 +132,7 @@ Public Class RentalTests
 
         Dim again As ValriRa.ScheduleCheckout = Schedule(renterId, "2026-06-02", "2026-06-04")
         again.btnView.PerformClick()
-        Assert.Contains("Return Case", Offered(again))
+        Assert.Contains("Return Case", Column(again.ComboBox1, "EquipmentName"))
         For Each window As Form In {screen, info, again}
             window.Close()
         Next

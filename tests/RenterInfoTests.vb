@@ -6,10 +6,6 @@ Public Class RenterInfoTests
         Return screen
     End Function
 
-    Private Function Renters(ByVal screen As ValriRa.RenterInfo) As List(Of String)
-        Return CType(screen.cboRenter.DataSource, DataView).Cast(Of DataRowView)().Select(Function(r) CStr(r("Name"))).ToList()
-    End Function
-
     Private Function Certify(ByVal renterId As Integer, ByVal level As String) As Object
         Return Db.Run("insert into renter_certification (renterid, certificationid, dateissued) select @p0, certificationid, '2026-01-10' from certification where type = @p1", renterId, level)
     End Function
@@ -40,7 +36,7 @@ Public Class RenterInfoTests
         screen.txtUTEID2.Text = "na123"
         Assert.Equal({"Newt Added was updated."}, Answering(Sub() screen.btnAdd.PerformClick()))
 
-        Assert.Contains("Newt Added", Renters(screen))
+        Assert.Contains("Newt Added", Column(screen.cboRenter, "Name"))
         Assert.False(screen.txtFname2.Visible)
         screen.cboRenter.SelectedValue = CInt(Db.Run("select max(renterid) from renter where lastname = 'Added'"))
         Assert.Equal("na123", screen.txtUTEID.Text)
@@ -78,11 +74,11 @@ Public Class RenterInfoTests
         Dim screen As ValriRa.RenterInfo = OpenOn(id)
 
         Assert.Equal({"Are you sure you want to delete Dora Deleted?"}, Answering(Sub() screen.btnDelete.PerformClick(), DialogResult.No))
-        Assert.Contains("Dora Deleted", Renters(screen))
+        Assert.Contains("Dora Deleted", Column(screen.cboRenter, "Name"))
 
         Assert.Equal({"Are you sure you want to delete Dora Deleted?", "Dora Deleted was deleted"},
                      Answering(Sub() screen.btnDelete.PerformClick(), DialogResult.Yes))
-        Assert.DoesNotContain("Dora Deleted", Renters(screen))
+        Assert.DoesNotContain("Dora Deleted", Column(screen.cboRenter, "Name"))
         Assert.Equal(0, CInt(Db.Run("select count(*) from renter_certification where renterid = @p0", id)))
         screen.Close()
     End Sub
