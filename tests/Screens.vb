@@ -8,11 +8,10 @@ Imports System.Reflection
 ''' </summary>
 Friend Module Screens
     ''' <summary>
-    ''' Runs click. Every window that opens meanwhile is handed to look (if given), then closed with
-    ''' answer. Returns what each showed: a message box's message, otherwise the window's title.
+    ''' Runs click. Every window that opens meanwhile is closed with answer. Returns what each
+    ''' showed: a message box's message, otherwise the window's title.
     ''' </summary>
-    Function Answering(ByVal click As Action, Optional ByVal answer As DialogResult = DialogResult.OK,
-                       Optional ByVal look As Action(Of Form) = Nothing) As List(Of String)
+    Function Answering(ByVal click As Action, Optional ByVal answer As DialogResult = DialogResult.OK) As List(Of String)
         Dim before As New List(Of Form)(Application.OpenForms.Cast(Of Form)())
         Dim seen As New List(Of String)
         Dim timer As New Timer With {.Interval = 100}
@@ -22,7 +21,6 @@ Friend Module Screens
                     If before.Contains(window) OrElse Not window.Visible OrElse window.DialogResult <> DialogResult.None Then Continue For
                     Dim message As FieldInfo = window.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
                     seen.Add(If(message Is Nothing, window.Text, CStr(message.GetValue(window))))
-                    If look IsNot Nothing AndAlso message Is Nothing Then look(window)
                     window.DialogResult = answer
                 Next
             End Sub
