@@ -145,19 +145,9 @@ create table rental_equipment (
     equipmentid int not null references equipment on delete cascade
 );
 
--- With the check-in date it saves the rental; with only the renter and check-out date it returns
--- that rental's RentalID.
-create function schedule_rental2(renterid int, requestdate_timeout timestamp,
-                                 requestdate_timein timestamp default null, show varchar default null)
-returns table (rentalid int) language plpgsql as $$
-begin
-    if requestdate_timein is null then
-        return query select r.rentalid from rental r
-            where r.renterid = $1 and r.requestdate_timeout = $2 order by r.rentalid desc limit 1;
-    else
-        insert into rental (renterid, requestdate_timeout, requestdate_timein, show) values ($1, $2, $3, $4);
-    end if;
-end
+create function schedule_rental2(renterid int, requestdate_timeout timestamp, requestdate_timein timestamp, show varchar)
+returns void language sql as $$
+    insert into rental (renterid, requestdate_timeout, requestdate_timein, show) values ($1, $2, $3, $4)
 $$;
 
 -- The equipment that no rental over the same dates holds, unless that rental is checked in.

@@ -38,6 +38,7 @@ Partial Public Class CheckIn
             ' ID column.
             cboRenter.DataSource = (ds.Tables("Renters").DefaultView)
         Catch ex As SqlException
+            MsgBox(ex.Message)
         End Try
         dc.Connection.Close()
     End Sub
@@ -64,6 +65,9 @@ Partial Public Class CheckIn
             cboRental.ValueMember = "RentalID"
             cboRental.DataSource = (ds.Tables("Rentals").DefaultView)
         Catch ex As SqlException
+            ' The previous renter's rentals must not stay on offer.
+            cboRental.DataSource = Nothing
+            MsgBox(ex.Message)
         End Try
         dc.Connection.Close()
     End Sub
@@ -90,6 +94,8 @@ Partial Public Class CheckIn
             ds.Tables("Equipment").DefaultView.AllowNew = False
             dgEquipment.DataSource = (ds.Tables("Equipment").DefaultView)
         Catch ex As SqlException
+            dgEquipment.DataSource = Nothing
+            MsgBox(ex.Message)
         End Try
         dc.Connection.Close()
     End Sub
@@ -132,7 +138,7 @@ Partial Public Class CheckIn
         ' only holds under a US-style culture.
         realTime = txtDateTime.Text
         'verify staff number:
-        If Not IsNumeric(txtStaff.Text) Then
+        If Not Integer.TryParse(txtStaff.Text, staffID) Then
             MsgBox("Please enter a correct staff ID")
             Return
         End If
@@ -157,9 +163,15 @@ Partial Public Class CheckIn
         dc.Parameters.Add(New SqlParameter("@all_returned", "yes"))
         dc.Parameters.Add(New SqlParameter("@staff_checkinID", staffID))
         dc.Parameters.Add(New SqlParameter("@DiscrepancyNotes", notes))
-        dc.Connection.Open()
-        dc.ExecuteNonQuery()
-        dc.Connection.Close()
+        Try
+            dc.Connection.Open()
+            dc.ExecuteNonQuery()
+        Catch ex As SqlException
+            MsgBox(ex.Message)
+            Return
+        Finally
+            dc.Connection.Close()
+        End Try
         MsgBox("Check In Successful")
 
     End Sub

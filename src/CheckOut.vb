@@ -30,7 +30,7 @@ Public Class CheckOut
         scom.Connection.Open()
         da = New SqlDataAdapter(scom)
         Try
-            ' On a SqlException the list keeps its previous contents and no message is shown.
+            ' On a SqlException the list keeps its previous contents and the error is shown.
             da.Fill(ds, "Renters")
             cboRenter.DisplayMember = "Name"
             cboRenter.ValueMember = "RenterID"
@@ -39,6 +39,7 @@ Public Class CheckOut
             ' CInt. This also loads the first renter's rentals.
             cboRenter.DataSource = ds.Tables("Renters").DefaultView
         Catch ex As SqlException
+            MsgBox(ex.Message)
         End Try
         scom.Connection.Close()
     End Sub
@@ -69,6 +70,9 @@ Public Class CheckOut
             ' for the first rental.
             cboRental.DataSource = ds.Tables("Rentals").DefaultView
         Catch ex As SqlException
+            ' The previous renter's rentals must not stay on offer.
+            cboRental.DataSource = Nothing
+            MsgBox(ex.Message)
         End Try
         scom.Connection.Close()
     End Sub
@@ -100,6 +104,8 @@ Public Class CheckOut
             ds.Tables("Equipment").DefaultView.AllowNew = False
             dgEquipment.DataSource = ds.Tables("Equipment").DefaultView
         Catch ex As SqlException
+            dgEquipment.DataSource = Nothing
+            MsgBox(ex.Message)
         End Try
         scom.Connection.Close()
 
@@ -125,7 +131,7 @@ Public Class CheckOut
         datetime = CDate(txtDateTime.Text)
     End If
 
-    If Not IsNumeric(txtStaff.Text) Then
+    If Not Integer.TryParse(txtStaff.Text, StaffID) Then
         MsgBox("Please enter a correct staff ID")
         Exit Sub
     ElseIf txtStaff.Text = "" Then
@@ -153,9 +159,15 @@ Public Class CheckOut
     ' This flag is always sent as the string "yes".
     scom.Parameters.Add(New SqlParameter("@all_checked_out", "yes"))
     scom.Parameters.Add(New SqlParameter("@staff_checkoutID", StaffID))
-    scom.Connection.Open()
-    scom.ExecuteNonQuery()
-    scom.Connection.Close()
+    Try
+        scom.Connection.Open()
+        scom.ExecuteNonQuery()
+    Catch ex As SqlException
+        MsgBox(ex.Message)
+        Exit Sub
+    Finally
+        scom.Connection.Close()
+    End Try
 
     MsgBox("Checkout Successful")
 

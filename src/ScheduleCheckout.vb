@@ -35,6 +35,7 @@ Public Class ScheduleCheckout
             cboRenter.ValueMember = "RenterID"
             cboRenter.DataSource = myDataSet.Tables("Renters").DefaultView
         Catch ex As SqlException
+            MsgBox(ex.Message)
         End Try
 
         ' Fill leaves an already opened connection open, so it is closed here.
@@ -82,13 +83,18 @@ Public Class ScheduleCheckout
         comm.Parameters.Add(New SqlParameter("@RequestDate_TimeIn", checkIn))
         comm.Parameters.Add(New SqlParameter("@show", show))
 
-        comm.Connection.Open()
+        Try
+            comm.Connection.Open()
 
-        comm.ExecuteNonQuery()
+            comm.ExecuteNonQuery()
+        Catch ex As SqlException
+            MsgBox(ex.Message)
+            Exit Sub
+        Finally
+            comm.Connection.Close()
+        End Try
 
-        comm.Connection.Close()
-
-        ' Reached only when ExecuteNonQuery did not throw.
+        ' Reached only when the rental was saved.
         Get_Rental_ID()
         Refresh_Available_Equipment()
 
@@ -107,20 +113,22 @@ Public Class ScheduleCheckout
         ' Called only after btnNext_Click has checked this text with IsDate.
         checkOut = CDate(txtCheckOut.Text)
 
-        comm = New SqlCommand("Schedule_Rental2", myConnection)
-        comm.CommandType = CommandType.StoredProcedure
+        comm = New SqlCommand("select RentalID from Rental where RenterID = @RenterID and RequestDate_TimeOut = @RequestDate_TimeOut order by RentalID desc", myConnection)
+        comm.CommandType = CommandType.Text
         comm.Parameters.Add(New SqlParameter("@RenterID", renterID))
         comm.Parameters.Add(New SqlParameter("@RequestDate_TimeOut", checkOut))
         comm.Connection.Open()
 
-        indatareader = comm.ExecuteReader
+        Try
+            indatareader = comm.ExecuteReader
 
-        ' Only the first row is read; with no row, txtRentalID keeps its old text.
-        If indatareader.Read Then
-            Me.txtRentalID.Text = indatareader.Item("RentalID")
-        End If
-
-        comm.Connection.Close()
+            ' Only the first row, the newest rental, is read; with no row, txtRentalID keeps its old text.
+            If indatareader.Read Then
+                Me.txtRentalID.Text = indatareader.Item("RentalID")
+            End If
+        Finally
+            comm.Connection.Close()
+        End Try
 
     End Sub
 
@@ -143,6 +151,7 @@ Public Class ScheduleCheckout
             ComboBox1.ValueMember = "EquipmentID"
             ComboBox1.DataSource = myDataSet.Tables("Equipment").DefaultView
         Catch ex As SqlException
+            MsgBox(ex.Message)
         End Try
 
         comm.Connection.Close()
@@ -171,11 +180,16 @@ Public Class ScheduleCheckout
         comm.Parameters.Add(New SqlParameter("@RentalID", CInt(txtRentalID.Text)))
         comm.Parameters.Add(New SqlParameter("@EquipmentID", CInt(ComboBox1.SelectedValue)))
 
-        comm.Connection.Open()
+        Try
+            comm.Connection.Open()
 
-        comm.ExecuteNonQuery()
-
-        comm.Connection.Close()
+            comm.ExecuteNonQuery()
+        Catch ex As SqlException
+            MsgBox(ex.Message)
+            Exit Sub
+        Finally
+            comm.Connection.Close()
+        End Try
 
         MsgBox(ComboBox1.Text & " has been added to the rental.")
         Refresh_Available_Equipment()

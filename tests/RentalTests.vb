@@ -20,14 +20,22 @@ Public Class RentalTests
     <Fact>
     Public Sub ScheduleSavesTheRentalAndKeepsItsNumberButRefusesABadDate()
         Dim renterId As Integer = AddRenter("Sam", "Scheduler")
+        Dim goneId As Integer = AddRenter("Gus", "Gone")
         Dim screen As ValriRa.ScheduleCheckout = Schedule(renterId, "2026-07-01", "soon")
 
         Assert.Equal({"Please enter a valid check in date."}, Answering(Sub() screen.btnView.PerformClick()))
         Assert.Equal(0, CInt(Db.Run("select count(*) from rental where renterid = @p0", renterId)))
 
         screen.txtCheckIn.Text = "2026-07-04"
+        screen.cboRenter.SelectedValue = goneId
+        Db.Run("delete from renter where renterid = @p0", goneId)
+        Assert.Contains("foreign key", Assert.Single(Answering(Sub() screen.btnView.PerformClick())))
+        Assert.Equal("", screen.txtRentalID.Text)
+
+        screen.cboRenter.SelectedValue = renterId
         Assert.Empty(Answering(Sub() screen.btnView.PerformClick()))
         Assert.Equal(CStr(Db.Run("select rentalid from rental where renterid = @p0 and show = 'Spring Show'", renterId)), screen.txtRentalID.Text)
+        Assert.Equal(1, CInt(Db.Run("select count(*) from rental where renterid = @p0", renterId)))
         screen.Close()
     End Sub
 
