@@ -97,12 +97,12 @@ create table renter_certification (
 );
 
 create view view_renter_certification as
-    select r.firstname, r.lastname, c.type
+    select r.renterid, r.firstname, r.lastname, c.type
     from renter_certification rc join renter r using (renterid) join certification c using (certificationid);
 
-create function delete_renter(firstname varchar, lastname varchar)
+create function delete_renter(renterid int)
 returns void language sql as $$
-    delete from renter where renter.firstname = delete_renter.firstname and renter.lastname = delete_renter.lastname
+    delete from renter where renter.renterid = delete_renter.renterid
 $$;
 
 create function edit_renter(renterid int, firstname varchar, lastname varchar, uteid varchar, phonenumber varchar,

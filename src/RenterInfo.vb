@@ -11,8 +11,8 @@ Partial Public Class RenterInfo
     Private Sub RenterInfo_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'Fill cboRenter
         Refresh_Renters_List()
-        ' When the list has rows, setting the combo's DataSource raises SelectedIndexChanged. That
-        ' loads the first renter's details before this call reads the name boxes.
+        ' When the list has rows, setting the combo's DataSource raises SelectedIndexChanged, which
+        ' already loads the first renter's details and certifications.
         Refresh_Certification()
         Refresh_Levels()
     End Sub
@@ -47,6 +47,7 @@ Partial Public Class RenterInfo
             cboRenter.DataSource = ds.Tables("Renters").DefaultView
         Catch updateerror As System.Data.SqlClient.SqlException
             Dim e As System.Data.SqlClient.SqlException = updateerror
+            MsgBox(e.Message)
         End Try
         ' Fill leaves a connection it found open still open, so the connection opened above is
         ' closed here.
@@ -55,8 +56,7 @@ Partial Public Class RenterInfo
     End Sub
 
     ''' <summary>
-    ''' Lists certification types for the renter named in txtFname and txtLname. Call it only after
-    ''' those boxes hold the selected renter.
+    ''' Lists certification types for the renter selected in cboRenter.
     ''' </summary>
     Private Sub Refresh_Certification()
 
@@ -69,19 +69,14 @@ Partial Public Class RenterInfo
         cnn = New SqlClient.SqlConnection(ConfigurationManager.ConnectionStrings("dbgrp1").ConnectionString)
         ds = New DataSet
 
-        Dim strFname As String
-        Dim strLname As String
-        strFname = txtFname.Text
-        strLname = txtLname.Text
+        Dim strRenter As Integer = CInt(cboRenter.SelectedValue)
 
         cmd = New System.Data.SqlClient.SqlCommand _
             ("select type " & _
-            "from view_renter_certification where firstname=@FirstName and lastname=@LastName", cnn)
+            "from view_renter_certification where renterid=@RenterID", cnn)
         cmd.CommandType = CommandType.Text
         cmd.Parameters.Add( _
-            New System.Data.SqlClient.SqlParameter("@FirstName", strFname))
-        cmd.Parameters.Add( _
-            New System.Data.SqlClient.SqlParameter("@LastName", strLname))
+            New System.Data.SqlClient.SqlParameter("@RenterID", strRenter))
         cmd.Connection.Open()
         da = New System.Data.SqlClient.SqlDataAdapter(cmd)
 
@@ -92,6 +87,7 @@ Partial Public Class RenterInfo
             dgCertification.DataSource = ds.Tables("Certification_Level").DefaultView
         Catch updateerror As System.Data.SqlClient.SqlException
             Dim e As System.Data.SqlClient.SqlException = updateerror
+            MsgBox(e.Message)
         End Try
         cmd.Connection.Close()
 
@@ -175,13 +171,14 @@ Partial Public Class RenterInfo
             cboLevel.DataSource = ds.Tables("Levels").DefaultView
         Catch updateerror As System.Data.SqlClient.SqlException
             Dim e As System.Data.SqlClient.SqlException = updateerror
+            MsgBox(e.Message)
         End Try
         cmd.Connection.Close()
 
     End Sub
 
     ''' <summary>
-    ''' Only the first and last name from the boxes are passed to delete_Renter, not RenterID.
+    ''' Deletes the renter selected in cboRenter, by RenterID; the names are only shown.
     ''' </summary>
     Private Sub btnDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDelete.Click
 
@@ -199,6 +196,7 @@ Partial Public Class RenterInfo
 
             Dim strFname As String = txtFname.Text
             Dim strLname As String = txtLname.Text
+            Dim strRenter As Integer = CInt(cboRenter.SelectedValue)
 
             ' call stored procedure to delete renter
             cmd = New System.Data.SqlClient.SqlCommand _
@@ -207,14 +205,17 @@ Partial Public Class RenterInfo
             cmd.CommandType = CommandType.StoredProcedure
 
             cmd.Parameters.Add( _
-                New System.Data.SqlClient.SqlParameter("@FirstName", strFname))
+                New System.Data.SqlClient.SqlParameter("@RenterID", strRenter))
 
-            cmd.Parameters.Add( _
-                New System.Data.SqlClient.SqlParameter("@LastName", strLname))
-
-            cmd.Connection.Open()
-            cmd.ExecuteNonQuery()
-            cmd.Connection.Close()
+            Try
+                cmd.Connection.Open()
+                cmd.ExecuteNonQuery()
+            Catch updateerror As System.Data.SqlClient.SqlException
+                MsgBox(updateerror.Message)
+                Exit Sub
+            Finally
+                cmd.Connection.Close()
+            End Try
 
             'Show renter is deleted
             MsgBox(txtFname.Text & " " & txtLname.Text & " was deleted")
@@ -226,8 +227,6 @@ Partial Public Class RenterInfo
 
     Private Sub cboRenter_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboRenter.SelectedIndexChanged
         Refresh_Renter_Info()
-        ' Certifications are matched on the names in txtFname and txtLname. Refresh_Renter_Info
-        ' must fill those boxes first, or the grid shows the previous renter.
         Refresh_Certification()
     End Sub
 
@@ -288,6 +287,11 @@ Partial Public Class RenterInfo
         strEmail = txtEmail.Text
         Dim strGradDate As String
         strGradDate = txtGraduation.Text
+        ' A blank date is saved as no date; other text must read as a date.
+        If strGradDate <> "" And Not IsDate(strGradDate) Then
+            MsgBox("Please enter a valid graduation date.")
+            Exit Sub
+        End If
 
         ' call stored procedure to UPDATE renter
         cmd = New System.Data.SqlClient.SqlCommand _
@@ -308,12 +312,18 @@ Partial Public Class RenterInfo
         cmd.Parameters.Add( _
             New System.Data.SqlClient.SqlParameter("@email", strEmail))
         cmd.Parameters.Add( _
-            New System.Data.SqlClient.SqlParameter("@GraduationDate", CDate(strGradDate)))
+            New System.Data.SqlClient.SqlParameter("@GraduationDate", If(strGradDate = "", DBNull.Value, CDate(strGradDate))))
 
-        cmd.Connection.Open()
-        cmd.ExecuteNonQuery()
-        MsgBox(strFname & " " & strLname & " was updated.")
-        cmd.Connection.Close()
+        Try
+            cmd.Connection.Open()
+            cmd.ExecuteNonQuery()
+            MsgBox(strFname & " " & strLname & " was updated.")
+        Catch updateerror As System.Data.SqlClient.SqlException
+            MsgBox(updateerror.Message)
+            Exit Sub
+        Finally
+            cmd.Connection.Close()
+        End Try
 
         'UPDATE the page to see changes
         btnCancel_Click(sender, e)
@@ -413,10 +423,16 @@ Partial Public Class RenterInfo
         cmd.Parameters.Add( _
             New System.Data.SqlClient.SqlParameter("@GraduationDate", dtGrad))
 
-        cmd.Connection.Open()
-        cmd.ExecuteNonQuery()
-        MsgBox(strFname & " " & strLname & " was updated.")
-        cmd.Connection.Close()
+        Try
+            cmd.Connection.Open()
+            cmd.ExecuteNonQuery()
+            MsgBox(strFname & " " & strLname & " was updated.")
+        Catch updateerror As System.Data.SqlClient.SqlException
+            MsgBox(updateerror.Message)
+            Exit Sub
+        Finally
+            cmd.Connection.Close()
+        End Try
 
         'UPDATE the page to see changes
         btnCancel2_Click(sender, e)
@@ -490,15 +506,20 @@ Partial Public Class RenterInfo
         cmd.Parameters.Add( _
             New System.Data.SqlClient.SqlParameter("@DateIssued", dtIssued))
 
-        cmd.Connection.Open()
-        cmd.ExecuteNonQuery()
-        MsgBox("Certification added.")
-        cmd.Connection.Close()
+        Try
+            cmd.Connection.Open()
+            cmd.ExecuteNonQuery()
+            MsgBox("Certification added.")
+        Catch updateerror As System.Data.SqlClient.SqlException
+            MsgBox(updateerror.Message)
+            Exit Sub
+        Finally
+            cmd.Connection.Close()
+        End Try
 
         'UPDATE the page to see changes
         btnCancel3_Click(sender, e)
-        ' The grid is filtered by the names in the detail boxes, so it reloads for the renter
-        ' still selected in cboRenter.
+        ' The grid reloads for the renter still selected in cboRenter.
         Refresh_Certification()
 
     End Sub

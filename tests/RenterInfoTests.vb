@@ -41,6 +41,13 @@ Public Class RenterInfoTests
         screen.cboRenter.SelectedValue = CInt(Db.Run("select max(renterid) from renter where lastname = 'Added'"))
         Assert.Equal("na123", screen.txtUTEID.Text)
         Assert.Equal(Date.Today, CDate(screen.txtGraduation.Text))
+
+        screen.btnAddNew.PerformClick()
+        screen.txtFname2.Text = New String("N"c, 51)
+        screen.txtLname2.Text = "Toolong"
+        Dim shown As List(Of String) = Answering(Sub() screen.btnAdd.PerformClick())
+        Assert.Contains("too long", Assert.Single(shown))
+        Assert.True(screen.txtFname2.Visible)
         screen.Close()
     End Sub
 
@@ -68,17 +75,37 @@ Public Class RenterInfoTests
     End Sub
 
     <Fact>
-    Public Sub DeleteAsksAndRemovesTheRenterWithCertificationsOnlyOnYes()
+    Public Sub UpdateKeepsABlankGraduationDateEmptyAndRefusesABadOne()
+        Dim id As Integer = AddRenter("Gale", "Nodate")
+        Dim screen As ValriRa.RenterInfo = OpenOn(id)
+        Assert.Equal("", screen.txtGraduation.Text)
+
+        screen.btnEdit.PerformClick()
+        screen.txtPhone.Text = "333"
+        Assert.Equal({"Gale Nodate was updated."}, Answering(Sub() screen.btnUpdate.PerformClick()))
+        Assert.Equal("333", CStr(Db.Run("select phonenumber from renter where renterid = @p0", id)))
+
+        screen.btnEdit.PerformClick()
+        screen.txtGraduation.Text = "next spring"
+        Assert.Equal({"Please enter a valid graduation date."}, Answering(Sub() screen.btnUpdate.PerformClick()))
+        Assert.True(IsDBNull(Db.Run("select graduationdate from renter where renterid = @p0", id)))
+        screen.Close()
+    End Sub
+
+    <Fact>
+    Public Sub DeleteAsksAndRemovesOnlyTheSelectedRenterWithCertificationsOnYes()
+        Dim twin As Integer = AddRenter("Dora", "Deleted")
         Dim id As Integer = AddRenter("Dora", "Deleted")
         Certify(id, "Level 1")
         Dim screen As ValriRa.RenterInfo = OpenOn(id)
 
         Assert.Equal({"Are you sure you want to delete Dora Deleted?"}, Answering(Sub() screen.btnDelete.PerformClick(), DialogResult.No))
-        Assert.Contains("Dora Deleted", Column(screen.cboRenter, "Name"))
+        Assert.Contains(CStr(id), Column(screen.cboRenter, "RenterID"))
 
         Assert.Equal({"Are you sure you want to delete Dora Deleted?", "Dora Deleted was deleted"},
                      Answering(Sub() screen.btnDelete.PerformClick(), DialogResult.Yes))
-        Assert.DoesNotContain("Dora Deleted", Column(screen.cboRenter, "Name"))
+        Assert.DoesNotContain(CStr(id), Column(screen.cboRenter, "RenterID"))
+        Assert.Contains(CStr(twin), Column(screen.cboRenter, "RenterID"))
         Assert.Equal(0, CInt(Db.Run("select count(*) from renter_certification where renterid = @p0", id)))
         screen.Close()
     End Sub
