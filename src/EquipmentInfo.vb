@@ -45,7 +45,7 @@ Partial Public Class EquipmentInfo
             ' view_Single_Equipment is searched by.
             Me.cboEquipment.ValueMember = "EquipmentName"
         Catch exp As SqlException
-            'Insert error handling here
+            MsgBox(exp.Message)
         End Try
 
         'Close Connection
@@ -147,6 +147,11 @@ Partial Public Class EquipmentInfo
         Dim dsEquipment As New DataSet
 
         'Declare variables
+        ' An empty list leaves txtID blank, which CInt can't convert.
+        If txtID.Text = "" Then
+            MsgBox("There is no equipment to delete.")
+            Exit Sub
+        End If
         Dim equipmentID As Integer = CInt(txtID.Text)
         ' The name is captured before the delete so the message can still show it after the row is
         ' gone.
@@ -161,14 +166,19 @@ Partial Public Class EquipmentInfo
         'Add parameters
         cmdEquipment.Parameters.Add(New SqlParameter("@EquipmentID", equipmentID))
 
-        'Open connection
-        cmdEquipment.Connection.Open()
+        Try
+            'Open connection
+            cmdEquipment.Connection.Open()
 
-        'Execute the command
-        cmdEquipment.ExecuteNonQuery()
-
-        'Close connection
-        cmdEquipment.Connection.Close()
+            'Execute the command
+            cmdEquipment.ExecuteNonQuery()
+        Catch exp As SqlException
+            MsgBox(exp.Message)
+            Exit Sub
+        Finally
+            'Close connection
+            cmdEquipment.Connection.Close()
+        End Try
 
         MsgBox(equipmentName + " has been deleted.")
 
@@ -219,7 +229,7 @@ Partial Public Class EquipmentInfo
             Else
             End If
         Catch exp As SqlException
-            'Insert error handling here
+            MsgBox(exp.Message)
         End Try
 
         'Close Connection
@@ -239,10 +249,17 @@ Partial Public Class EquipmentInfo
         Dim dsEquipment As New DataSet
 
         'Declare variables
+        If Me.txtID.Text = "" Then
+            MsgBox("There is no equipment to update.")
+            Exit Sub
+        End If
         Dim equipmentID As Integer = CInt(Me.txtID.Text)
         Dim equipmentName As String = Me.txtName.Text
-        ' CDate parses with the current culture and throws InvalidCastException on text it cannot
-        ' read as a date. CInt above does the same for an empty or non-numeric ID.
+        ' CDate parses with the current culture, so text it cannot read as a date is refused first.
+        If Not IsDate(Me.txtDate.Text) Then
+            MsgBox("Please enter a valid date.")
+            Exit Sub
+        End If
         Dim dateAdded As Date = CDate(Me.txtDate.Text)
         Dim condition As String = Me.txtCondition.Text
         Dim type As String = Me.txtType.Text
@@ -262,17 +279,24 @@ Partial Public Class EquipmentInfo
         cmdEquipment.Parameters.Add(New SqlParameter("@DateAdded", dateAdded))
         cmdEquipment.Parameters.Add(New SqlParameter("@Condition", condition))
 
-        'Open connection
-        cmdEquipment.Connection.Open()
+        Try
+            'Open connection
+            cmdEquipment.Connection.Open()
 
-        'Execute the command
-        cmdEquipment.ExecuteNonQuery()
-        ' The list is not reloaded here, so a renamed item keeps its old name in the list until
-        ' the form next loads.
+            'Execute the command
+            cmdEquipment.ExecuteNonQuery()
+        Catch exp As SqlException
+            MsgBox(exp.Message)
+            Exit Sub
+        Finally
+            'Close Connection
+            cmdEquipment.Connection.Close()
+        End Try
         MsgBox(equipmentName + " has been updated.")
 
-        'Close Connection
-        cmdEquipment.Connection.Close()
+        ' The list is reloaded so a renamed item shows and is found under its new name.
+        Form2_Load(sender, e)
+        Me.cboEquipment.SelectedValue = equipmentName
     End Sub
 
     Private Sub btnCancel2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel2.Click
@@ -308,6 +332,10 @@ Partial Public Class EquipmentInfo
 
         'Declare variables
         Dim equip As String = CStr(Me.txtName2.Text)
+        If Not IsDate(Me.txtDate2.Text) Then
+            MsgBox("Please enter a valid date.")
+            Exit Sub
+        End If
         Dim dateadd As Date = CDate(Me.txtDate2.Text)
         Dim cond As String = CStr(Me.txtCondition2.Text)
         Dim type1 As String = CStr(Me.txtType2.Text)
@@ -325,14 +353,19 @@ Partial Public Class EquipmentInfo
         cmdEquipment.Parameters.Add(New SqlParameter("@DateAdded", dateadd))
         cmdEquipment.Parameters.Add(New SqlParameter("@Condition", cond))
 
-        'Open connection
-        cmdEquipment.Connection.Open()
+        Try
+            'Open connection
+            cmdEquipment.Connection.Open()
 
-        'Execute the command
-        cmdEquipment.ExecuteNonQuery()
-
-        'Close connection
-        cmdEquipment.Connection.Close()
+            'Execute the command
+            cmdEquipment.ExecuteNonQuery()
+        Catch exp As SqlException
+            MsgBox(exp.Message)
+            Exit Sub
+        Finally
+            'Close connection
+            cmdEquipment.Connection.Close()
+        End Try
 
         MsgBox(equip + " has been added.")
         ' Reload the list first so the new item appears. Then reuse the cancel handler to hide and
@@ -381,7 +414,8 @@ Partial Public Class EquipmentInfo
             dsProblems.Tables("Problems").DefaultView.AllowNew = False
             Me.dgProblems.DataSource = dsProblems.Tables("Problems").DefaultView
         Catch exp As SqlException
-            'Insert error handling here
+            Me.dgProblems.DataSource = Nothing
+            MsgBox(exp.Message)
         End Try
 
         'Close Connection
@@ -428,7 +462,8 @@ Partial Public Class EquipmentInfo
             dsProblems.Tables("Certification").DefaultView.AllowNew = False
             Me.dgCertification.DataSource = dsProblems.Tables("Certification").DefaultView
         Catch exp As SqlException
-            'Insert error handling here
+            Me.dgCertification.DataSource = Nothing
+            MsgBox(exp.Message)
         End Try
 
         'Close Connection

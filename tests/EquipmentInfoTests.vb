@@ -26,6 +26,7 @@ Public Class EquipmentInfoTests
         Db.Run("delete from equipment")
         Dim screen As New ValriRa.EquipmentInfo
         screen.Show()
+        Assert.Equal({"There is no equipment to delete."}, Answering(Sub() screen.btnDelete.PerformClick()))
 
         screen.btnAdd.PerformClick()
         screen.txtName2.Text = "First Projector"
@@ -40,6 +41,8 @@ Public Class EquipmentInfoTests
         Assert.True(screen.btnAdd.Enabled)
 
         screen.btnAdd.PerformClick()
+        screen.txtName2.Text = "Undated Light"
+        Assert.Equal({"Please enter a valid date."}, Answering(Sub() screen.btnAddNew.PerformClick()))
         screen.txtName2.Text = "Never added"
         screen.btnCancel2.PerformClick()
         Assert.Equal("", screen.txtName2.Text)
@@ -66,11 +69,18 @@ Public Class EquipmentInfoTests
         Assert.Equal("Good", screen.txtCondition.Text)
 
         screen.btnEdit.PerformClick()
+        screen.txtName.Text = "Edit Mixer Two"
         screen.txtCondition.Text = "Worn knobs"
         screen.txtType.Text = "Studio"
-        Assert.Equal({"Edit Mixer has been updated."}, Answering(Sub() screen.btnUpdate.PerformClick()))
+        Assert.Equal({"Edit Mixer Two has been updated."}, Answering(Sub() screen.btnUpdate.PerformClick()))
         screen.btnEdit.PerformClick()
-        Assert.Equal({"Worn knobs", "Studio"}, {screen.txtCondition.Text, screen.txtType.Text})
+        screen.cboEquipment.SelectedIndex = -1
+        screen.cboEquipment.SelectedValue = "Edit Mixer Two"
+        Assert.Equal({"Edit Mixer Two", "Worn knobs", "Studio"}, {screen.cboEquipment.Text, screen.txtCondition.Text, screen.txtType.Text})
+
+        screen.btnEdit.PerformClick()
+        screen.txtDate.Text = ""
+        Assert.Equal({"Please enter a valid date."}, Answering(Sub() screen.btnUpdate.PerformClick()))
         screen.Close()
     End Sub
 
