@@ -52,7 +52,7 @@ Public Class Equipment
             ' Set the datagrid to display the datasource.
             dgEquipment.DataSource = ds.Tables("Equipment").DefaultView
         Catch ex As SqlClient.SqlException
-
+            MsgBox(ex.Message)
         End Try
 
 

@@ -27,6 +27,7 @@ Public Class Renters
             ds.Tables("Renters").DefaultView.AllowNew = False
             dgRenters.DataSource = ds.Tables("Renters").DefaultView
         Catch exc As SqlException
+            MsgBox(exc.Message)
         End Try
         'closing connection
         sel.Connection.Close()
