@@ -15,7 +15,7 @@ Partial Public Class EquipmentInfo
     ''' <summary>
     ''' Loads every equipment item, ordered by type and then name, into the drop-down list.
     ''' </summary>
-    Private Sub Form2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub EquipmentInfo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'Declare connection
         Dim cn As New SqlConnection(ConfigurationManager.ConnectionStrings("dbgrp1").ConnectionString)
 
@@ -184,7 +184,7 @@ Partial Public Class EquipmentInfo
 
         ' Rebinding the list drops the deleted item and, through its last step, refills the
         ' details for the new selection.
-        Form2_Load(sender, e)
+        EquipmentInfo_Load(sender, e)
     End Sub
 
     Private Sub cboEquipment_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboEquipment.SelectedIndexChanged
@@ -295,7 +295,7 @@ Partial Public Class EquipmentInfo
         MsgBox(equipmentName + " has been updated.")
 
         ' The list is reloaded so a renamed item shows and is found under its new name.
-        Form2_Load(sender, e)
+        EquipmentInfo_Load(sender, e)
         Me.cboEquipment.SelectedValue = equipmentName
     End Sub
 
@@ -370,7 +370,7 @@ Partial Public Class EquipmentInfo
         MsgBox(equip + " has been added.")
         ' Reload the list first so the new item appears. Then reuse the cancel handler to hide and
         ' clear the add fields.
-        Form2_Load(sender, e)
+        EquipmentInfo_Load(sender, e)
         btnCancel2_Click(sender, e)
     End Sub
 

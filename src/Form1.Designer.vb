@@ -19,23 +19,23 @@ Partial Public Class Form1
     'Do not modify it using the code editor.
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents MainMenu1 As System.Windows.Forms.MainMenu
-    Friend WithEvents MenuItem1 As System.Windows.Forms.MenuItem
-    Friend WithEvents MenuItem2 As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuFile As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuExit As System.Windows.Forms.MenuItem
     Friend WithEvents lblEquipment As System.Windows.Forms.Label
     Friend WithEvents lblRenters As System.Windows.Forms.Label
+    Friend WithEvents lblSchedule As System.Windows.Forms.Label
     Friend WithEvents lblCheckout As System.Windows.Forms.Label
-    Friend WithEvents lblCheckout2 As System.Windows.Forms.Label
-    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents lblCheckIn As System.Windows.Forms.Label
     <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
         Me.Label1 = New System.Windows.Forms.Label
         Me.MainMenu1 = New System.Windows.Forms.MainMenu
-        Me.MenuItem1 = New System.Windows.Forms.MenuItem
-        Me.MenuItem2 = New System.Windows.Forms.MenuItem
+        Me.mnuFile = New System.Windows.Forms.MenuItem
+        Me.mnuExit = New System.Windows.Forms.MenuItem
         Me.lblEquipment = New System.Windows.Forms.Label
         Me.lblRenters = New System.Windows.Forms.Label
+        Me.lblSchedule = New System.Windows.Forms.Label
         Me.lblCheckout = New System.Windows.Forms.Label
-        Me.lblCheckout2 = New System.Windows.Forms.Label
-        Me.Label2 = New System.Windows.Forms.Label
+        Me.lblCheckIn = New System.Windows.Forms.Label
         Me.SuspendLayout()
         '
         'Label1
@@ -50,18 +50,18 @@ Partial Public Class Form1
         '
         'MainMenu1
         '
-        Me.MainMenu1.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuItem1})
+        Me.MainMenu1.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuFile})
         '
-        'MenuItem1
+        'mnuFile
         '
-        Me.MenuItem1.Index = 0
-        Me.MenuItem1.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuItem2})
-        Me.MenuItem1.Text = "File"
+        Me.mnuFile.Index = 0
+        Me.mnuFile.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuExit})
+        Me.mnuFile.Text = "File"
         '
-        'MenuItem2
+        'mnuExit
         '
-        Me.MenuItem2.Index = 0
-        Me.MenuItem2.Text = "Exit"
+        Me.mnuExit.Index = 0
+        Me.mnuExit.Text = "Exit"
         '
         'lblEquipment
         '
@@ -85,46 +85,46 @@ Partial Public Class Form1
         Me.lblRenters.Text = "Renters"
         Me.lblRenters.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
+        'lblSchedule
+        '
+        Me.lblSchedule.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.lblSchedule.Font = New System.Drawing.Font("Microsoft Sans Serif", 24.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblSchedule.Location = New System.Drawing.Point(168, 264)
+        Me.lblSchedule.Name = "lblSchedule"
+        Me.lblSchedule.Size = New System.Drawing.Size(312, 48)
+        Me.lblSchedule.TabIndex = 3
+        Me.lblSchedule.Text = "Checkout Schedule"
+        Me.lblSchedule.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
         'lblCheckout
         '
         Me.lblCheckout.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.lblCheckout.Font = New System.Drawing.Font("Microsoft Sans Serif", 24.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.lblCheckout.Location = New System.Drawing.Point(168, 264)
+        Me.lblCheckout.Location = New System.Drawing.Point(168, 320)
         Me.lblCheckout.Name = "lblCheckout"
         Me.lblCheckout.Size = New System.Drawing.Size(312, 48)
-        Me.lblCheckout.TabIndex = 3
-        Me.lblCheckout.Text = "Checkout Schedule"
+        Me.lblCheckout.TabIndex = 4
+        Me.lblCheckout.Text = "Checkout"
         Me.lblCheckout.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
-        'lblCheckout2
+        'lblCheckIn
         '
-        Me.lblCheckout2.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.lblCheckout2.Font = New System.Drawing.Font("Microsoft Sans Serif", 24.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.lblCheckout2.Location = New System.Drawing.Point(168, 320)
-        Me.lblCheckout2.Name = "lblCheckout2"
-        Me.lblCheckout2.Size = New System.Drawing.Size(312, 48)
-        Me.lblCheckout2.TabIndex = 4
-        Me.lblCheckout2.Text = "Checkout"
-        Me.lblCheckout2.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
-        '
-        'Label2
-        '
-        Me.Label2.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.Label2.Font = New System.Drawing.Font("Microsoft Sans Serif", 24.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Label2.Location = New System.Drawing.Point(168, 376)
-        Me.Label2.Name = "Label2"
-        Me.Label2.Size = New System.Drawing.Size(312, 48)
-        Me.Label2.TabIndex = 5
-        Me.Label2.Text = "Check In"
-        Me.Label2.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.lblCheckIn.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.lblCheckIn.Font = New System.Drawing.Font("Microsoft Sans Serif", 24.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblCheckIn.Location = New System.Drawing.Point(168, 376)
+        Me.lblCheckIn.Name = "lblCheckIn"
+        Me.lblCheckIn.Size = New System.Drawing.Size(312, 48)
+        Me.lblCheckIn.TabIndex = 5
+        Me.lblCheckIn.Text = "Check In"
+        Me.lblCheckIn.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
         'Form1
         '
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
         Me.ClientSize = New System.Drawing.Size(792, 545)
-        Me.Controls.Add(Me.Label2)
-        Me.Controls.Add(Me.lblCheckout2)
+        Me.Controls.Add(Me.lblCheckIn)
         Me.Controls.Add(Me.lblCheckout)
+        Me.Controls.Add(Me.lblSchedule)
         Me.Controls.Add(Me.lblRenters)
         Me.Controls.Add(Me.lblEquipment)
         Me.Controls.Add(Me.Label1)

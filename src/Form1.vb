@@ -28,22 +28,22 @@ Public Class Form1
         frmRenters.ShowDialog()
     End Sub
 
-    Private Sub lblCheckout_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblCheckout.Click
+    Private Sub lblSchedule_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblSchedule.Click
         frmSchedule.ShowDialog()
     End Sub
 
-    Private Sub lblCheckout2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblCheckout2.Click
+    Private Sub lblCheckout_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblCheckout.Click
         frmCheckout.ShowDialog()
     End Sub
 
-    Private Sub Label2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label2.Click
+    Private Sub lblCheckIn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblCheckIn.Click
         frmCheckin.ShowDialog()
     End Sub
 
     ''' <summary>
     ''' File, Exit. Closing this main form ends the program.
     ''' </summary>
-    Private Sub MenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem2.Click
+    Private Sub mnuExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuExit.Click
         Me.Close()
     End Sub
 End Class

@@ -39,7 +39,7 @@ Partial Public Class RenterInfo
     Friend WithEvents btnAdd As System.Windows.Forms.Button
     Friend WithEvents btnCancel2 As System.Windows.Forms.Button
     Friend WithEvents dgCertification As System.Windows.Forms.DataGrid
-    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents btnAddNewCert As System.Windows.Forms.Button
     Friend WithEvents cboLevel As System.Windows.Forms.ComboBox
     Friend WithEvents txtCertDate As System.Windows.Forms.TextBox
     Friend WithEvents btnCancel3 As System.Windows.Forms.Button
@@ -54,7 +54,7 @@ Partial Public Class RenterInfo
     Friend WithEvents txtLname2 As System.Windows.Forms.TextBox
     Friend WithEvents lblLname2 As System.Windows.Forms.Label
     Friend WithEvents txtFname2 As System.Windows.Forms.TextBox
-    Friend WithEvents lblfname2 As System.Windows.Forms.Label
+    Friend WithEvents lblFname2 As System.Windows.Forms.Label
     Friend WithEvents lblCert As System.Windows.Forms.Label
     Friend WithEvents lblCertDate As System.Windows.Forms.Label
     Friend WithEvents btnAddCert As System.Windows.Forms.Button
@@ -89,11 +89,11 @@ Partial Public Class RenterInfo
         Me.txtLname2 = New System.Windows.Forms.TextBox
         Me.lblLname2 = New System.Windows.Forms.Label
         Me.txtFname2 = New System.Windows.Forms.TextBox
-        Me.lblfname2 = New System.Windows.Forms.Label
+        Me.lblFname2 = New System.Windows.Forms.Label
         Me.btnAdd = New System.Windows.Forms.Button
         Me.btnCancel2 = New System.Windows.Forms.Button
         Me.dgCertification = New System.Windows.Forms.DataGrid
-        Me.Button1 = New System.Windows.Forms.Button
+        Me.btnAddNewCert = New System.Windows.Forms.Button
         Me.cboLevel = New System.Windows.Forms.ComboBox
         Me.lblCert = New System.Windows.Forms.Label
         Me.lblCertDate = New System.Windows.Forms.Label
@@ -347,13 +347,13 @@ Partial Public Class RenterInfo
         Me.txtFname2.Text = ""
         Me.txtFname2.Visible = False
         '
-        'lblfname2
+        'lblFname2
         '
-        Me.lblfname2.Location = New System.Drawing.Point(328, 80)
-        Me.lblfname2.Name = "lblfname2"
-        Me.lblfname2.TabIndex = 19
-        Me.lblfname2.Text = "First Name"
-        Me.lblfname2.Visible = False
+        Me.lblFname2.Location = New System.Drawing.Point(328, 80)
+        Me.lblFname2.Name = "lblFname2"
+        Me.lblFname2.TabIndex = 19
+        Me.lblFname2.Text = "First Name"
+        Me.lblFname2.Visible = False
         '
         'btnAdd
         '
@@ -384,13 +384,13 @@ Partial Public Class RenterInfo
         Me.dgCertification.Size = New System.Drawing.Size(296, 80)
         Me.dgCertification.TabIndex = 33
         '
-        'Button1
+        'btnAddNewCert
         '
-        Me.Button1.Location = New System.Drawing.Point(168, 400)
-        Me.Button1.Name = "Button1"
-        Me.Button1.Size = New System.Drawing.Size(144, 23)
-        Me.Button1.TabIndex = 34
-        Me.Button1.Text = "Add Certification"
+        Me.btnAddNewCert.Location = New System.Drawing.Point(168, 400)
+        Me.btnAddNewCert.Name = "btnAddNewCert"
+        Me.btnAddNewCert.Size = New System.Drawing.Size(144, 23)
+        Me.btnAddNewCert.TabIndex = 34
+        Me.btnAddNewCert.Text = "Add Certification"
         '
         'cboLevel
         '
@@ -452,7 +452,7 @@ Partial Public Class RenterInfo
         Me.Controls.Add(Me.lblCertDate)
         Me.Controls.Add(Me.lblCert)
         Me.Controls.Add(Me.cboLevel)
-        Me.Controls.Add(Me.Button1)
+        Me.Controls.Add(Me.btnAddNewCert)
         Me.Controls.Add(Me.dgCertification)
         Me.Controls.Add(Me.btnAdd)
         Me.Controls.Add(Me.btnCancel2)
@@ -467,7 +467,7 @@ Partial Public Class RenterInfo
         Me.Controls.Add(Me.txtLname2)
         Me.Controls.Add(Me.lblLname2)
         Me.Controls.Add(Me.txtFname2)
-        Me.Controls.Add(Me.lblfname2)
+        Me.Controls.Add(Me.lblFname2)
         Me.Controls.Add(Me.btnUpdate)
         Me.Controls.Add(Me.btnCancel)
         Me.Controls.Add(Me.btnEdit)

@@ -242,7 +242,7 @@ Partial Public Class RenterInfo
         txtPhone.ReadOnly = False
         txtGraduation.ReadOnly = False
         btnCancel.Visible = True
-        btnUPdate.Visible = True
+        btnUpdate.Visible = True
         btnEdit.Enabled = False
     End Sub
 
@@ -257,7 +257,7 @@ Partial Public Class RenterInfo
         txtPhone.ReadOnly = True
         txtGraduation.ReadOnly = True
         btnCancel.Visible = False
-        btnUPdate.Visible = False
+        btnUpdate.Visible = False
         btnEdit.Enabled = True
         'Display normal info
         Refresh_Renter_Info()
@@ -336,7 +336,7 @@ Partial Public Class RenterInfo
     ''' </summary>
     Private Sub btnAddNew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAddNew.Click
         lblEmail2.Visible = True
-        lblfname2.Visible = True
+        lblFname2.Visible = True
         lblGraduation2.Visible = True
         lblPhone2.Visible = True
         lblUTEID2.Visible = True
@@ -354,7 +354,7 @@ Partial Public Class RenterInfo
 
     Private Sub btnCancel2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel2.Click
         lblEmail2.Visible = False
-        lblfname2.Visible = False
+        lblFname2.Visible = False
         lblGraduation2.Visible = False
         lblPhone2.Visible = False
         lblUTEID2.Visible = False
@@ -445,14 +445,14 @@ Partial Public Class RenterInfo
     ''' <summary>
     ''' Shows the certification entry controls. btnCancel3_Click hides them and clears the date.
     ''' </summary>
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+    Private Sub btnAddNewCert_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAddNewCert.Click
         lblCert.Visible = True
         lblCertDate.Visible = True
         cboLevel.Visible = True
         txtCertDate.Visible = True
         btnAddCert.Visible = True
         btnCancel3.Visible = True
-        Button1.Enabled = False
+        btnAddNewCert.Enabled = False
     End Sub
 
     Private Sub btnCancel3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel3.Click
@@ -462,7 +462,7 @@ Partial Public Class RenterInfo
         txtCertDate.Visible = False
         btnAddCert.Visible = False
         btnCancel3.Visible = False
-        Button1.Enabled = True
+        btnAddNewCert.Enabled = True
         'clear the textboxes
         txtCertDate.Text = ""
     End Sub

@@ -22,7 +22,7 @@ Partial Class ScheduleCheckout
     Friend WithEvents txtShow As System.Windows.Forms.TextBox
     Friend WithEvents Label6 As System.Windows.Forms.Label
     Friend WithEvents btnView As System.Windows.Forms.Button
-    Friend WithEvents ComboBox1 As System.Windows.Forms.ComboBox
+    Friend WithEvents cboEquipment As System.Windows.Forms.ComboBox
     Friend WithEvents Label7 As System.Windows.Forms.Label
     Friend WithEvents txtRentalID As System.Windows.Forms.TextBox
     Friend WithEvents btnAdd As System.Windows.Forms.Button
@@ -46,7 +46,7 @@ Partial Class ScheduleCheckout
         Me.txtShow = New System.Windows.Forms.TextBox
         Me.Label6 = New System.Windows.Forms.Label
         Me.btnView = New System.Windows.Forms.Button
-        Me.ComboBox1 = New System.Windows.Forms.ComboBox
+        Me.cboEquipment = New System.Windows.Forms.ComboBox
         Me.Label7 = New System.Windows.Forms.Label
         Me.txtRentalID = New System.Windows.Forms.TextBox
         Me.btnAdd = New System.Windows.Forms.Button
@@ -135,12 +135,12 @@ Partial Class ScheduleCheckout
         Me.btnView.TabIndex = 10
         Me.btnView.Text = "View Available Equipment"
         '
-        'ComboBox1
+        'cboEquipment
         '
-        Me.ComboBox1.Location = New System.Drawing.Point(56, 304)
-        Me.ComboBox1.Name = "ComboBox1"
-        Me.ComboBox1.Size = New System.Drawing.Size(184, 21)
-        Me.ComboBox1.TabIndex = 11
+        Me.cboEquipment.Location = New System.Drawing.Point(56, 304)
+        Me.cboEquipment.Name = "cboEquipment"
+        Me.cboEquipment.Size = New System.Drawing.Size(184, 21)
+        Me.cboEquipment.TabIndex = 11
         '
         'Label7
         '
@@ -173,7 +173,7 @@ Partial Class ScheduleCheckout
         Me.Controls.Add(Me.btnAdd)
         Me.Controls.Add(Me.txtRentalID)
         Me.Controls.Add(Me.Label7)
-        Me.Controls.Add(Me.ComboBox1)
+        Me.Controls.Add(Me.cboEquipment)
         Me.Controls.Add(Me.btnView)
         Me.Controls.Add(Me.Label6)
         Me.Controls.Add(Me.txtShow)

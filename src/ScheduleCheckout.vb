@@ -45,10 +45,9 @@ Public Class ScheduleCheckout
     End Sub
 
     ''' <summary>
-    ''' Handles btnView. Both dates are checked before any database work, so a bad date exits with
-    ''' nothing saved.
+    ''' Both dates are checked before any database work, so a bad date exits with nothing saved.
     ''' </summary>
-    Private Sub btnNext_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnView.Click
+    Private Sub btnView_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnView.Click
         Dim conString As String = ConfigurationManager.ConnectionStrings("dbgrp1").ConnectionString
         Dim myConnection As New SqlConnection(conString)
         Dim myDataSet As New DataSet
@@ -110,7 +109,7 @@ Public Class ScheduleCheckout
         Dim checkOut As Date
 
         renterID = CInt(cboRenter.SelectedValue)
-        ' Called only after btnNext_Click has checked this text with IsDate.
+        ' Called only after btnView_Click has checked this text with IsDate.
         checkOut = CDate(txtCheckOut.Text)
 
         comm = New SqlCommand("select RentalID from Rental where RenterID = @RenterID and RequestDate_TimeOut = @RequestDate_TimeOut order by RentalID desc", myConnection)
@@ -133,7 +132,7 @@ Public Class ScheduleCheckout
     End Sub
 
     '<summary>
-    'Populates ComboBox1 with the equipment free over the dates of the rental in txtRentalID
+    'Populates cboEquipment with the equipment free over the dates of the rental in txtRentalID
     '</summary>
     Private Sub Refresh_Available_Equipment()
         Dim myConnection As New SqlConnection(ConfigurationManager.ConnectionStrings("dbgrp1").ConnectionString)
@@ -147,9 +146,9 @@ Public Class ScheduleCheckout
         Dim dtr As New SqlDataAdapter(comm)
         Try
             dtr.Fill(myDataSet, "Equipment")
-            ComboBox1.DisplayMember = "EquipmentName"
-            ComboBox1.ValueMember = "EquipmentID"
-            ComboBox1.DataSource = myDataSet.Tables("Equipment").DefaultView
+            cboEquipment.DisplayMember = "EquipmentName"
+            cboEquipment.ValueMember = "EquipmentID"
+            cboEquipment.DataSource = myDataSet.Tables("Equipment").DefaultView
         Catch ex As SqlException
             MsgBox(ex.Message)
         End Try
@@ -158,8 +157,8 @@ Public Class ScheduleCheckout
     End Sub
 
     ''' <summary>
-    ''' Handles btnAdd: puts the equipment chosen in ComboBox1 on the rental in txtRentalID, which
-    ''' btnNext_Click fills once the rental is saved.
+    ''' Puts the equipment chosen in cboEquipment on the rental in txtRentalID, which btnView_Click
+    ''' fills once the rental is saved.
     ''' </summary>
     Private Sub btnAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAdd.Click
         Dim myConnection As New SqlConnection(ConfigurationManager.ConnectionStrings("dbgrp1").ConnectionString)
@@ -170,7 +169,7 @@ Public Class ScheduleCheckout
             Exit Sub
         End If
 
-        If ComboBox1.Items.Count = 0 Then
+        If cboEquipment.Items.Count = 0 Then
             MsgBox("There is no equipment to add.")
             Exit Sub
         End If
@@ -178,7 +177,7 @@ Public Class ScheduleCheckout
         comm = New SqlCommand("Add_Rental_Equipment", myConnection)
         comm.CommandType = CommandType.StoredProcedure
         comm.Parameters.Add(New SqlParameter("@RentalID", CInt(txtRentalID.Text)))
-        comm.Parameters.Add(New SqlParameter("@EquipmentID", CInt(ComboBox1.SelectedValue)))
+        comm.Parameters.Add(New SqlParameter("@EquipmentID", CInt(cboEquipment.SelectedValue)))
 
         Try
             comm.Connection.Open()
@@ -191,7 +190,7 @@ Public Class ScheduleCheckout
             comm.Connection.Close()
         End Try
 
-        MsgBox(ComboBox1.Text & " has been added to the rental.")
+        MsgBox(cboEquipment.Text & " has been added to the rental.")
         Refresh_Available_Equipment()
     End Sub
 

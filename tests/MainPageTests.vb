@@ -5,9 +5,9 @@ Public Class MainPageTests
         main.Show()
         Assert.Equal("ValriRa Main Page", main.Label1.Text)
         Assert.Equal({"Equipment", "Renters", "Checkout Schedule", "Checkout", "Check In"},
-                     {main.lblEquipment.Text, main.lblRenters.Text, main.lblCheckout.Text, main.lblCheckout2.Text, main.Label2.Text})
+                     {main.lblEquipment.Text, main.lblRenters.Text, main.lblSchedule.Text, main.lblCheckout.Text, main.lblCheckIn.Text})
 
-        main.MenuItem2.PerformClick()
+        main.mnuExit.PerformClick()
 
         Assert.True(main.IsDisposed)
     End Sub
@@ -17,7 +17,7 @@ Public Class MainPageTests
         Dim main As New ValriRa.Form1
         main.Show()
         Dim opened As New List(Of String)
-        For Each entry As Label In {main.lblEquipment, main.lblRenters, main.lblCheckout, main.lblCheckout2, main.Label2}
+        For Each entry As Label In {main.lblEquipment, main.lblRenters, main.lblSchedule, main.lblCheckout, main.lblCheckIn}
             opened.AddRange(Answering(Sub() ClickOn(entry)))
         Next
         Assert.Equal({"Equipment", "Renters", "ScheduleCheckout", "CheckOut", "CheckIn"}, opened)

@@ -45,15 +45,15 @@ Public Class RentalTests
         Dim renterId As Integer = AddRenter("Rita", "Renter")
         Dim screen As ValriRa.ScheduleCheckout = Schedule(renterId, "2026-08-01", "2026-08-05")
         screen.btnView.PerformClick()
-        Assert.Contains("Rent Spotlight", Column(screen.ComboBox1, "EquipmentName"))
+        Assert.Contains("Rent Spotlight", Column(screen.cboEquipment, "EquipmentName"))
 
-        screen.ComboBox1.Text = "Rent Spotlight"
+        screen.cboEquipment.Text = "Rent Spotlight"
         Assert.Equal({"Rent Spotlight has been added to the rental."}, Answering(Sub() screen.btnAdd.PerformClick()))
-        Assert.DoesNotContain("Rent Spotlight", Column(screen.ComboBox1, "EquipmentName"))
+        Assert.DoesNotContain("Rent Spotlight", Column(screen.cboEquipment, "EquipmentName"))
 
         Dim other As ValriRa.ScheduleCheckout = Schedule(AddRenter("Otto", "Overlap"), "2026-08-04", "2026-08-09")
         other.btnView.PerformClick()
-        Assert.DoesNotContain("Rent Spotlight", Column(other.ComboBox1, "EquipmentName"))
+        Assert.DoesNotContain("Rent Spotlight", Column(other.cboEquipment, "EquipmentName"))
 
         Dim checkout As New ValriRa.CheckOut
         checkout.Show()
@@ -140,7 +140,7 @@ Public Class RentalTests
 
         Dim again As ValriRa.ScheduleCheckout = Schedule(renterId, "2026-06-02", "2026-06-04")
         again.btnView.PerformClick()
-        Assert.Contains("Return Case", Column(again.ComboBox1, "EquipmentName"))
+        Assert.Contains("Return Case", Column(again.cboEquipment, "EquipmentName"))
         For Each window As Form In {screen, info, again}
             window.Close()
         Next

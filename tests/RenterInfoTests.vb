@@ -114,7 +114,7 @@ Public Class RenterInfoTests
     Public Sub AddCertificationRefusesABadDateAndSavesAGoodOne()
         Dim id As Integer = AddRenter("Cert", "Seeker")
         Dim screen As ValriRa.RenterInfo = OpenOn(id)
-        screen.Button1.PerformClick()
+        screen.btnAddNewCert.PerformClick()
         screen.cboLevel.Text = "Level 2"
 
         screen.txtCertDate.Text = "not a date"
