@@ -21,9 +21,7 @@ Partial Public Class CheckIn
 
     Private Sub Refresh_Renters_List()
         Dim cnPath As SqlConnection
-        Dim cnPath1 As String
-        cnPath1 = ConfigurationManager.ConnectionStrings("dbgrp1").ConnectionString
-        cnPath = New SqlConnection(cnPath1)
+        cnPath = New SqlConnection(ConfigurationManager.ConnectionStrings("dbgrp1").ConnectionString)
         Dim ds As New DataSet
         Dim dc As New SqlCommand("select FirstName + ' ' + LastName as [Name], RenterID from View_all_renter_info order by firstname", cnPath)
         dc.CommandType = CommandType.Text
@@ -36,7 +34,7 @@ Partial Public Class CheckIn
             ' DisplayMember and ValueMember are set before DataSource. Binding raises
             ' SelectedIndexChanged, and the chained handlers need SelectedValue to already be the
             ' ID column.
-            cboRenter.DataSource = (ds.Tables("Renters").DefaultView)
+            cboRenter.DataSource = ds.Tables("Renters").DefaultView
         Catch ex As SqlException
             MsgBox(ex.Message)
         End Try
@@ -44,11 +42,11 @@ Partial Public Class CheckIn
     End Sub
 
     Private Sub Get_Renter_History()
-        Dim cnPath1 As SqlConnection
-        cnPath1 = New SqlConnection(ConfigurationManager.ConnectionStrings("dbgrp1").ConnectionString)
+        Dim cnPath As SqlConnection
+        cnPath = New SqlConnection(ConfigurationManager.ConnectionStrings("dbgrp1").ConnectionString)
         Dim ds As New DataSet
         Dim renter_id As Integer = CType(cboRenter.SelectedValue, Integer)
-        Dim dc As New SqlCommand("Find_renters_invoice2", cnPath1)
+        Dim dc As New SqlCommand("Find_renters_invoice2", cnPath)
         dc.CommandType = CommandType.StoredProcedure
         ' Clearing these stops the previous renter's staff ID and equipment from staying on
         ' screen. If this renter has no rentals, the grid stays empty.
@@ -63,7 +61,7 @@ Partial Public Class CheckIn
             ' equipment grid for the first rental.
             cboRental.DisplayMember = "RequestDate_TimeOut"
             cboRental.ValueMember = "RentalID"
-            cboRental.DataSource = (ds.Tables("Rentals").DefaultView)
+            cboRental.DataSource = ds.Tables("Rentals").DefaultView
         Catch ex As SqlException
             ' The previous renter's rentals must not stay on offer.
             cboRental.DataSource = Nothing
@@ -79,11 +77,11 @@ Partial Public Class CheckIn
 
     Private Sub cboRental_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboRental.SelectedIndexChanged
         'get the equipment for this rental from view_checkout_equipment stored procedure
-        Dim cnPath1 As SqlConnection
-        cnPath1 = New SqlConnection(ConfigurationManager.ConnectionStrings("dbgrp1").ConnectionString)
+        Dim cnPath As SqlConnection
+        cnPath = New SqlConnection(ConfigurationManager.ConnectionStrings("dbgrp1").ConnectionString)
         Dim ds As New DataSet
         Dim rentalID As Integer = CType(cboRental.SelectedValue, Integer)
-        Dim dc As New SqlCommand("view_checkout_equipment", cnPath1)
+        Dim dc As New SqlCommand("view_checkout_equipment", cnPath)
         dc.CommandType = CommandType.StoredProcedure
         dc.Parameters.Add(New SqlParameter("@rentalID", rentalID))
         dc.Connection.Open()
@@ -92,7 +90,7 @@ Partial Public Class CheckIn
             da.Fill(ds, "Equipment")
             ' Mono's read-only DataGrid fails when it gets the focus on an empty list that allows new rows.
             ds.Tables("Equipment").DefaultView.AllowNew = False
-            dgEquipment.DataSource = (ds.Tables("Equipment").DefaultView)
+            dgEquipment.DataSource = ds.Tables("Equipment").DefaultView
         Catch ex As SqlException
             dgEquipment.DataSource = Nothing
             MsgBox(ex.Message)
@@ -121,11 +119,8 @@ Partial Public Class CheckIn
     Private Sub btnCheckIn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCheckIn.Click
         Dim cnPath As SqlConnection
         cnPath = New SqlConnection(ConfigurationManager.ConnectionStrings("dbgrp1").ConnectionString)
-        Dim ds As New DataSet
         Dim realTime As DateTime
         Dim dc As SqlCommand
-        Dim da As SqlDataAdapter
-        Dim dr As SqlDataReader
         Dim rentalID, staffID As Integer
         Dim notes As String
         notes = txtDiscrep.Text
@@ -146,7 +141,6 @@ Partial Public Class CheckIn
             MsgBox("Please enter a staff ID.")
             Return
         End If
-        staffID = txtStaff.Text
         'get rentalID 
         If (cboRental.Items.Count > 0) Then
             rentalID = CType(cboRental.SelectedValue, Integer)

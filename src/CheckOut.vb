@@ -21,7 +21,6 @@ Public Class CheckOut
         Dim con As New SqlConnection(ConfigurationManager.ConnectionStrings("dbgrp1").ConnectionString)
         Dim scom As New SqlCommand("select FirstName + ' ' + LastName as [Name], RenterID from View_all_renter_info order by firstname", con)
         Dim da As SqlDataAdapter
-        Dim dr As SqlDataReader
         Dim ds As New DataSet
 
         scom.CommandType = CommandType.Text
@@ -47,7 +46,6 @@ Public Class CheckOut
         Dim con As New SqlConnection(ConfigurationManager.ConnectionStrings("dbgrp1").ConnectionString)
         Dim scom As SqlCommand
         Dim da As SqlDataAdapter
-        Dim dr As SqlDataReader
         Dim ds As New DataSet
         Dim RenterID As Integer = CInt(cboRenter.SelectedValue)
 
@@ -85,7 +83,6 @@ Public Class CheckOut
         Dim con As New SqlConnection(ConfigurationManager.ConnectionStrings("dbgrp1").ConnectionString)
         Dim scom As SqlCommand
         Dim da As SqlDataAdapter
-        Dim dr As SqlDataReader
         Dim ds As New DataSet
         Dim RentalID As Integer = CInt(cboRental.SelectedValue)
 
@@ -114,9 +111,6 @@ Public Class CheckOut
     Private Sub btnCheckOut_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCheckOut.Click
     Dim con As New SqlConnection(ConfigurationManager.ConnectionStrings("dbgrp1").ConnectionString)
     Dim scom As SqlCommand
-    Dim da As SqlDataAdapter
-    Dim dr As SqlDataReader
-    Dim ds As New DataSet
     Dim StaffID As Integer
     Dim datetime As Date
     Dim RentalID As Integer
@@ -137,8 +131,6 @@ Public Class CheckOut
     ElseIf txtStaff.Text = "" Then
         MsgBox("Please enter a staff ID.")
         Exit Sub
-    Else
-        StaffID = CInt(txtStaff.Text)
     End If
 
     ' An empty rental list has no SelectedValue to convert, so checkout stops here.

@@ -1,7 +1,7 @@
 Option Strict On
 Option Explicit On 
 
-Imports System.Data.sqlClient
+Imports System.Data.SqlClient
 Public Class Equipment
     Inherits System.Windows.Forms.Form
     ''' <summary>

@@ -143,9 +143,6 @@ Partial Public Class EquipmentInfo
         'Declare connection
         Dim cn As New SqlConnection(ConfigurationManager.ConnectionStrings("dbgrp1").ConnectionString)
 
-        'Declare datasets
-        Dim dsEquipment As New DataSet
-
         'Declare variables
         ' An empty list leaves txtID blank, which CInt can't convert.
         If txtID.Text = "" Then
@@ -191,9 +188,6 @@ Partial Public Class EquipmentInfo
         'Declare connection
         Dim cn As New SqlConnection(ConfigurationManager.ConnectionStrings("dbgrp1").ConnectionString)
 
-        'Declare datasets
-        Dim dsEquipment As New DataSet
-
         'Declare variables
         Dim equipmentName As String = Convert.ToString(Me.cboEquipment.SelectedValue)
 
@@ -226,7 +220,6 @@ Partial Public Class EquipmentInfo
                 Me.txtType.Text = CStr(sdrEquipment.Item("Type"))
                 Me.txtCondition.Text = CStr(sdrEquipment.Item("Condition"))
                 Me.txtDate.Text = CStr(sdrEquipment.Item("DateAdded"))
-            Else
             End If
         Catch exp As SqlException
             MsgBox(exp.Message)
@@ -244,9 +237,6 @@ Partial Public Class EquipmentInfo
     Private Sub btnUpdate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnUpdate.Click
         'Declare connection
         Dim cn As New SqlConnection(ConfigurationManager.ConnectionStrings("dbgrp1").ConnectionString)
-
-        'Declare datasets
-        Dim dsEquipment As New DataSet
 
         'Declare variables
         If Me.txtID.Text = "" Then
@@ -327,19 +317,15 @@ Partial Public Class EquipmentInfo
         'Declare connection
         Dim cn As New SqlConnection(ConfigurationManager.ConnectionStrings("dbgrp1").ConnectionString)
 
-        'Declare datasets
-        Dim dsEquipment As New DataSet
-
         'Declare variables
-        Dim equip As String = CStr(Me.txtName2.Text)
+        Dim equip As String = Me.txtName2.Text
         If Not IsDate(Me.txtDate2.Text) Then
             MsgBox("Please enter a valid date.")
             Exit Sub
         End If
         Dim dateadd As Date = CDate(Me.txtDate2.Text)
-        Dim cond As String = CStr(Me.txtCondition2.Text)
-        Dim type1 As String = CStr(Me.txtType2.Text)
-        Dim equipmentID As Integer
+        Dim cond As String = Me.txtCondition2.Text
+        Dim type As String = Me.txtType2.Text
 
         'Declare command
         Dim cmdEquipment As New SqlCommand("add_Equipment", cn)
@@ -349,7 +335,7 @@ Partial Public Class EquipmentInfo
 
         'Add parameters
         cmdEquipment.Parameters.Add(New SqlParameter("@EquipmentName", equip))
-        cmdEquipment.Parameters.Add(New SqlParameter("@Type", type1))
+        cmdEquipment.Parameters.Add(New SqlParameter("@Type", type))
         cmdEquipment.Parameters.Add(New SqlParameter("@DateAdded", dateadd))
         cmdEquipment.Parameters.Add(New SqlParameter("@Condition", cond))
 
@@ -402,9 +388,6 @@ Partial Public Class EquipmentInfo
         'Declare data adapter
         Dim daProblems As New SqlDataAdapter(cmdProblems)
 
-        'Declare SqlDataReader object
-        Dim sdrProblems As SqlDataReader
-
         Try
             'Fill the dataset
             daProblems.Fill(dsProblems, "Problems")
@@ -430,43 +413,40 @@ Partial Public Class EquipmentInfo
         Dim cn As New SqlConnection(ConfigurationManager.ConnectionStrings("dbgrp1").ConnectionString)
 
         'Declare datasets
-        Dim dsProblems As New DataSet
+        Dim dsCertification As New DataSet
 
         'Declare variables
         Dim equipmentName As String = Me.txtName.Text
 
         'Declare command
-        Dim cmdProblems As New SqlCommand("view_Single_Equipment_Certification", cn)
+        Dim cmdCertification As New SqlCommand("view_Single_Equipment_Certification", cn)
 
         'Declare command type
-        cmdProblems.CommandType = CommandType.StoredProcedure
+        cmdCertification.CommandType = CommandType.StoredProcedure
 
         'Add parameters
-        cmdProblems.Parameters.Add(New SqlParameter("@EquipmentName", equipmentName))
+        cmdCertification.Parameters.Add(New SqlParameter("@EquipmentName", equipmentName))
 
         'Open connection
-        cmdProblems.Connection.Open()
+        cmdCertification.Connection.Open()
 
         'Declare data adapter
-        Dim daProblems As New SqlDataAdapter(cmdProblems)
-
-        'Declare SqlDataReader object
-        Dim sdrProblems As SqlDataReader
+        Dim daCertification As New SqlDataAdapter(cmdCertification)
 
         Try
             'Fill the dataset
-            daProblems.Fill(dsProblems, "Certification")
+            daCertification.Fill(dsCertification, "Certification")
 
             'Data bind
             ' Mono's read-only DataGrid fails when it gets the focus on an empty list that allows new rows.
-            dsProblems.Tables("Certification").DefaultView.AllowNew = False
-            Me.dgCertification.DataSource = dsProblems.Tables("Certification").DefaultView
+            dsCertification.Tables("Certification").DefaultView.AllowNew = False
+            Me.dgCertification.DataSource = dsCertification.Tables("Certification").DefaultView
         Catch exp As SqlException
             Me.dgCertification.DataSource = Nothing
             MsgBox(exp.Message)
         End Try
 
         'Close Connection
-        cmdProblems.Connection.Close()
+        cmdCertification.Connection.Close()
     End Sub
 End Class

@@ -25,7 +25,6 @@ Partial Public Class RenterInfo
         Dim cnn As System.Data.SqlClient.SqlConnection
         Dim ds As System.Data.DataSet
         Dim cmd As System.Data.SqlClient.SqlCommand
-        Dim dr As System.Data.SqlClient.SqlDataReader
         Dim da As System.Data.SqlClient.SqlDataAdapter
 
         cnn = New SqlClient.SqlConnection(ConfigurationManager.ConnectionStrings("dbgrp1").ConnectionString)
@@ -46,8 +45,7 @@ Partial Public Class RenterInfo
             cboRenter.ValueMember = "RenterID"
             cboRenter.DataSource = ds.Tables("Renters").DefaultView
         Catch updateerror As System.Data.SqlClient.SqlException
-            Dim e As System.Data.SqlClient.SqlException = updateerror
-            MsgBox(e.Message)
+            MsgBox(updateerror.Message)
         End Try
         ' Fill leaves a connection it found open still open, so the connection opened above is
         ' closed here.
@@ -63,7 +61,6 @@ Partial Public Class RenterInfo
         Dim cnn As System.Data.SqlClient.SqlConnection
         Dim ds As System.Data.DataSet
         Dim cmd As System.Data.SqlClient.SqlCommand
-        Dim dr As System.Data.SqlClient.SqlDataReader
         Dim da As System.Data.SqlClient.SqlDataAdapter
 
         cnn = New SqlClient.SqlConnection(ConfigurationManager.ConnectionStrings("dbgrp1").ConnectionString)
@@ -86,8 +83,7 @@ Partial Public Class RenterInfo
             ds.Tables("Certification_Level").DefaultView.AllowNew = False
             dgCertification.DataSource = ds.Tables("Certification_Level").DefaultView
         Catch updateerror As System.Data.SqlClient.SqlException
-            Dim e As System.Data.SqlClient.SqlException = updateerror
-            MsgBox(e.Message)
+            MsgBox(updateerror.Message)
         End Try
         cmd.Connection.Close()
 
@@ -96,22 +92,19 @@ Partial Public Class RenterInfo
     Private Sub Refresh_Renter_Info()
 
         Dim cnn As System.Data.SqlClient.SqlConnection
-        Dim ds As System.Data.DataSet
         Dim cmd As System.Data.SqlClient.SqlCommand
         Dim dr As System.Data.SqlClient.SqlDataReader
-        Dim da As System.Data.SqlClient.SqlDataAdapter
 
         cnn = New SqlClient.SqlConnection(ConfigurationManager.ConnectionStrings("dbgrp1").ConnectionString)
-        ds = New DataSet
 
-        Dim strRENTER As String = 0
+        Dim strRenter As String = 0
         ' With an empty list SelectedValue is Nothing, which CInt turns into 0. No row is then
         ' read, and the boxes keep their old text.
-        strRENTER = CInt(cboRenter.SelectedValue)
+        strRenter = CInt(cboRenter.SelectedValue)
 
         cmd = New System.Data.SqlClient.SqlCommand _
             ("select * " & _
-            "from View_all_renter_info where RenterID =" & strRENTER, cnn)
+            "from View_all_renter_info where RenterID =" & strRenter, cnn)
         cmd.CommandType = CommandType.Text
         cmd.Connection.Open()
         dr = cmd.ExecuteReader()
@@ -150,7 +143,6 @@ Partial Public Class RenterInfo
         Dim cnn As System.Data.SqlClient.SqlConnection
         Dim ds As System.Data.DataSet
         Dim cmd As System.Data.SqlClient.SqlCommand
-        Dim dr As System.Data.SqlClient.SqlDataReader
         Dim da As System.Data.SqlClient.SqlDataAdapter
 
         cnn = New SqlClient.SqlConnection(ConfigurationManager.ConnectionStrings("dbgrp1").ConnectionString)
@@ -170,8 +162,7 @@ Partial Public Class RenterInfo
             cboLevel.ValueMember = "CertificationID"
             cboLevel.DataSource = ds.Tables("Levels").DefaultView
         Catch updateerror As System.Data.SqlClient.SqlException
-            Dim e As System.Data.SqlClient.SqlException = updateerror
-            MsgBox(e.Message)
+            MsgBox(updateerror.Message)
         End Try
         cmd.Connection.Close()
 
@@ -187,15 +178,10 @@ Partial Public Class RenterInfo
 
 
             Dim cnn As System.Data.SqlClient.SqlConnection
-            Dim ds As System.Data.DataSet
             Dim cmd As System.Data.SqlClient.SqlCommand
-            Dim dr As System.Data.SqlClient.SqlDataReader
 
             cnn = New SqlClient.SqlConnection(ConfigurationManager.ConnectionStrings("dbgrp1").ConnectionString)
-            ds = New DataSet
 
-            Dim strFname As String = txtFname.Text
-            Dim strLname As String = txtLname.Text
             Dim strRenter As Integer = CInt(cboRenter.SelectedValue)
 
             ' call stored procedure to delete renter
@@ -266,17 +252,14 @@ Partial Public Class RenterInfo
     Private Sub btnUpdate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnUpdate.Click
 
         Dim cnn As System.Data.SqlClient.SqlConnection
-        Dim ds As System.Data.DataSet
         Dim cmd As System.Data.SqlClient.SqlCommand
-        Dim dr As System.Data.SqlClient.SqlDataReader
 
         cnn = New SqlClient.SqlConnection(ConfigurationManager.ConnectionStrings("dbgrp1").ConnectionString)
-        ds = New DataSet
 
-        Dim strRENTER As String = 0
+        Dim strRenter As String = 0
         ' The row to update comes from the combo's RenterID, not from the edited boxes. Changing a
         ' name still updates the same renter.
-        strRENTER = CInt(cboRenter.SelectedValue)
+        strRenter = CInt(cboRenter.SelectedValue)
 
         Dim strFname As String = txtFname.Text
         Dim strLname As String = txtLname.Text
@@ -298,7 +281,6 @@ Partial Public Class RenterInfo
             ("edit_renter", cnn)
         cmd.CommandType = CommandType.StoredProcedure
 
-        ' VB names ignore case, so strRenter here is the strRENTER set from the combo above.
         cmd.Parameters.Add( _
             New System.Data.SqlClient.SqlParameter("@RenterId", strRenter))
         cmd.Parameters.Add( _
@@ -380,13 +362,10 @@ Partial Public Class RenterInfo
     Private Sub btnAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAdd.Click
         ' this is shitty - it just adds but doesn't check to see if it's already in the database or if fields have an incorrect format etc...
         Dim cnn As System.Data.SqlClient.SqlConnection
-        Dim ds As System.Data.DataSet
         Dim cmd As System.Data.SqlClient.SqlCommand
-        Dim dr As System.Data.SqlClient.SqlDataReader
         Dim dtGrad As DateTime
 
         cnn = New SqlClient.SqlConnection(ConfigurationManager.ConnectionStrings("dbgrp1").ConnectionString)
-        ds = New DataSet
 
         Dim strFname As String = txtFname2.Text
         Dim strLname As String = txtLname2.Text
@@ -470,13 +449,10 @@ Partial Public Class RenterInfo
     Private Sub btnAddCert_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAddCert.Click
 
         Dim cnn As System.Data.SqlClient.SqlConnection
-        Dim ds As System.Data.DataSet
         Dim cmd As System.Data.SqlClient.SqlCommand
-        Dim dr As System.Data.SqlClient.SqlDataReader
         Dim dtIssued As Date
 
         cnn = New SqlClient.SqlConnection(ConfigurationManager.ConnectionStrings("dbgrp1").ConnectionString)
-        ds = New DataSet
 
         ' set parameters
         Dim strRenter As Integer = cboRenter.SelectedValue

@@ -1,7 +1,5 @@
 Imports System.Data
 Imports System.Data.SqlClient
-Imports System.Data.SqlDbType
-Imports System.Data.OleDb
 
 ''' <summary>
 ''' Form for scheduling a rental: pick a renter, enter checkout and check-in dates and a show, then
@@ -20,7 +18,6 @@ Public Class ScheduleCheckout
         Dim myConnection As New SqlConnection(conString)
         Dim myDataSet As New DataSet
         Dim comm As New SqlCommand("select FirstName + ' ' + LastName as [Name], RenterID from View_all_renter_info order by firstname", myConnection)
-        Dim reader As SqlDataReader
         comm.CommandType = CommandType.Text
 
         comm.Connection.Open()
@@ -50,13 +47,11 @@ Public Class ScheduleCheckout
     Private Sub btnView_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnView.Click
         Dim conString As String = ConfigurationManager.ConnectionStrings("dbgrp1").ConnectionString
         Dim myConnection As New SqlConnection(conString)
-        Dim myDataSet As New DataSet
         Dim renterID As Integer
         Dim show As String
         Dim checkOut, checkIn As DateTime
         Dim comm As SqlCommand
 
-        Dim reader As SqlDataReader
         ' With no renter selected, SelectedValue is Nothing and CInt gives 0.
         renterID = CInt(cboRenter.SelectedValue)
         show = txtShow.Text
@@ -102,7 +97,6 @@ Public Class ScheduleCheckout
     Private Sub Get_Rental_ID()
         Dim conString As String = ConfigurationManager.ConnectionStrings("dbgrp1").ConnectionString
         Dim myConnection As New SqlConnection(conString)
-        Dim myDataSet As New DataSet
         Dim comm As SqlCommand
         Dim indatareader As SqlDataReader
         Dim renterID As Integer
